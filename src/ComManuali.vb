@@ -151,10 +151,10 @@ Public Class ComManuali
         ' @circa Leggo gli Holding Register
         Dim slaveAddress As Byte = My.Settings.indirizzo
         Dim functionCode As Byte = &H3
-        ' &HBB8 is 3000, so the six registers read are 3000 to 3005. That range includes 3000 to
-        ' 3003, which this screen writes.
+        ' &HBB8 is 3000; the seven words read carry registers 3000 to 3003 at the even words,
+        ' the ones this screen writes.
         Dim startAddress As UInt16 = &HBB8
-        Dim amount As Integer = 6
+        Dim amount As Integer = 7
         Dim inputframe As Byte() = Nothing
 
         ' @circa lettura dei dati, visualizzazione dell'invio e invio trama
@@ -371,7 +371,7 @@ Public Class ComManuali
         Dim slaveAddress As Byte = My.Settings.indirizzo
         Dim functionCode As Byte = &H3
         Dim startAddress As UInt16 = &H0
-        Dim amount As Integer = 30
+        Dim amount As Integer = 31
         Dim inputframe As Byte() = Nothing
 
         ' @circa lettura dei dati, visualizzazione dell'invio e invio trama

@@ -6,10 +6,6 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
 
-
-    Private Property LabelItem1 As Object
-
-
     ''' <summary>
     ''' Column 0 holds register numbers 1000 to 1010 and column 1 their names; Carica_Tab_Parametri
     ''' fills column 2 by row index.
@@ -102,21 +98,21 @@ Partial Public Class Form1
             GoTo Chiusura
         End Try
 
-        ' Function code 3 reads holding registers; 30 registers from address 0 fill the status
-        ' table.
+        ' Function code 3 reads holding registers; 31 words from address 0 (values at the even
+        ' words) fill the 16 rows of the status table.
         slaveAddress = CByte(My.Settings.indirizzo)
         fnctionCode = 3
         startAddress = 0
 
-        amount = 30
+        amount = 31
 
         byteFrame = ReadHolingRegisters(slaveAddress, fnctionCode, startAddress, amount)
 
         txtSendMsg.Text = DisplayValue(byteFrame)
         serialPort.Write(byteFrame, 0, byteFrame.Length)
 
-        ' Fixed wait for the reply. At 19200 baud 8N1 a byte takes about 0.52 ms, so a 65-byte
-        ' reply needs about 34 ms; anything that arrives after 100 ms counts as missing.
+        ' Fixed wait for the reply. At 19200 baud 8N1 a byte takes about 0.52 ms, so a 67-byte
+        ' reply needs about 35 ms; anything that arrives after 100 ms counts as missing.
         Thread.Sleep(100)
 
         ' A Modbus exception reply is 5 bytes, so only longer replies are decoded here.
@@ -388,7 +384,7 @@ Chiusura:
         startAddress = 1000
 
 
-        lungh = 20
+        lungh = 21
         byteFrame = ReadHolingRegisters(slaveAddress, fnctionCode, startAddress, lungh)
 
         txtSendMsg.Text = DisplayValue(byteFrame)
@@ -525,7 +521,7 @@ Chiusura:
         ' Remote-control block at 3000 to match the register numbers in Tabella_ctrl.
         startAddress = 3000
 
-        amount = 6
+        amount = 7
 
         byteFrame = ReadHolingRegisters(slaveAddress, fnctionCode, startAddress, amount)
 

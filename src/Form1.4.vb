@@ -37,7 +37,7 @@ Partial Public Class Form1
         comando = &H3
         ' &H3E8 is register address 1000.
         dato = &H3E8
-        lenght = 20
+        lenght = 21
         msg = ReadHolingRegisters(slave, comando, dato, lenght)
         serialPort.Write(msg, 0, msg.Length)
 

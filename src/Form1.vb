@@ -35,7 +35,12 @@ Partial Public Class Form1
 
 #End Region
 
-    Private Property LabelItem1 As Object
+    ' The status label of impostazioni, the window that the no-reply paths lead back to.
+    Private ReadOnly Property LabelItem1 As Object
+        Get
+            Return impostazioni.LabelItem1
+        End Get
+    End Property
 
 #Region "Componenti"
     '''<summary>

@@ -364,8 +364,9 @@ Public Class Programmazione
         Dim add As UInt16 = 1000
 
 
-        ' Reads 20 registers starting at 1000 with function 3, in one request and one reply.
-        Dim dim1 As Integer = 20
+        ' Reads 21 words starting at 1000 with function 3 (registers 1000 to 1010 at the even
+        ' words), in one request and one reply.
+        Dim dim1 As Integer = 21
 
         Dim data As Byte() = Form1.ReadHolingRegisters(ind, funk, add, dim1)
         Form1.txtSendMsg.Text = Form1.DisplayValue(data)

@@ -573,7 +573,7 @@ Public Class download
 
             MsgBox("Creato il file txt nel percorso: " & filePath, MsgBoxStyle.Information, "Comunicazione")
             myFile.Close()
-            FtpUploadFile(filePath, "ftp://203.0.113.10/" & Path.GetFileName(filePath), "guest_user", "FTP_PASSWORD_PLACEHOLDER")
+            FtpUploadFile(filePath, My.Settings.serverftp & Path.GetFileName(filePath), "guest_user", "FTP_PASSWORD_PLACEHOLDER")
 
             MsgBox("finito upload")
         Else
@@ -607,7 +607,7 @@ Public Class download
                 MsgBox("file simile trovato e cancellato")
             End If
 
-            FtpDownloadFile(filePath, "ftp://203.0.113.10/" & Path.GetFileName(filePath), "guest_user", "FTP_PASSWORD_PLACEHOLDER")
+            FtpDownloadFile(filePath, My.Settings.serverftp & Path.GetFileName(filePath), "guest_user", "FTP_PASSWORD_PLACEHOLDER")
             MsgBox("finito download")
 
             path1 = filePath

@@ -52,7 +52,7 @@ Public Class impostazioni
             UpdateComboBoxDrawMode()
         Else
             ' Creates an empty plant list so that later reads find the file.
-            Dim fs As FileStream = File.Create(dir)
+            File.Create(dir).Dispose()
 
         End If
         LabelX3.ForeColor = Color.White

@@ -77,6 +77,15 @@ Namespace My
                 Return CType(Me("calendarioConnectionString"),String)
             End Get
         End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("ftp://203.0.113.10/")>  _
+        Public ReadOnly Property serverftp() As String
+            Get
+                Return CType(Me("serverftp"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 
