@@ -127,7 +127,7 @@ Namespace DevComponents.DotNetBar
         Inherits Button
 
         Public Property ColorTable As eButtonColor
-        Public Property EnableMarkup As Boolean = True
+        Public Property EnableMarkup As Boolean
         Public Property ImageFixedSize As Size
         Public Property ImagePosition As eImagePosition
         Public Property ImageTextSpacing As Integer
@@ -292,7 +292,7 @@ Namespace DevComponents.DotNetBar
         End Sub
 
         Protected Overrides Sub InsertItem(index As Integer, item As BaseItem)
-            item.Host = _host
+            If _host IsNot Nothing Then item.Host = _host
             MyBase.InsertItem(index, item)
             _host?.Invalidate()
         End Sub

@@ -7,8 +7,8 @@ Imports System.Collections.ObjectModel
 Namespace DevComponents.Instrumentation
 
     Public Enum TextAlignment
-        BottomLeft
         BottomCenter
+        BottomLeft
         BottomRight
     End Enum
 
@@ -96,7 +96,7 @@ Namespace DevComponents.Instrumentation
 
     Public Class GaugePin
         Inherits GaugeItem
-        Public Property Visible As Boolean = True
+        Public Property Visible As Boolean
     End Class
 
     Public Class GaugeTickMarkLayout
