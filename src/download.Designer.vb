@@ -125,7 +125,6 @@ Partial Class download
         Me.ButtonX2.TabIndex = 41
         Me.ButtonX2.Text = "Upload dati su FTP"
         Me.ButtonX2.TextColor = System.Drawing.Color.White
-        Me.ButtonX2.Visible = False
         '
         'ButtonX4
         '
@@ -143,7 +142,6 @@ Partial Class download
         Me.ButtonX4.TabIndex = 42
         Me.ButtonX4.Text = "Download dati da FTP"
         Me.ButtonX4.TextColor = System.Drawing.Color.White
-        Me.ButtonX4.Visible = False
         '
         'LabelX16
         '

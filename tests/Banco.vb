@@ -15,6 +15,8 @@ Public Module Banco
     ''' </summary>
     Public Sub SuUI(ByVal azione As Action)
         If ui Is Nothing Then
+            ' The FTP server of the tests is the stand-in on this machine, never the shipped address.
+            MySettings.Default("serverftp") = "ftp://127.0.0.1:2121/"
             Dim pronto As New ManualResetEventSlim()
             Dim t As New Thread(Sub()
                                     ' An error in a timer or an event is kept for the next call, not shown in a box.
