@@ -89,7 +89,7 @@ Partial Public Class Form1
                     Programmazione.TextBox22.Text = ore & ":" & minuti
 
                 ElseIf i = "2" Then
-                    Programmazione.ComboBox1.SelectedValue = ricevuto
+                    Programmazione.ComboBox1.SelectedValue = CInt(p)
 
                 ElseIf i = "4" Then
                     Programmazione.TextBox2.Text = ricevuto

@@ -577,7 +577,7 @@ Chiusura:
         Ora = Hour(Now)
         Minuti = Minute(Now)
 
-        Giorno = Weekday(Now) - 1
+        Giorno = Weekday(Now, FirstDayOfWeek.Monday)
         ComboBox1.SelectedValue = Giorno
 
         Mese = Month(Now)
