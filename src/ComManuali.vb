@@ -417,7 +417,7 @@ Public Class ComManuali
                         ' tested on the next load.
                         If Form1.DataGridViewX2.Rows.Item(0).Cells(2).Value = "262" Then
                             Form1.LabelX15.Text = "Versione Firmware: 1.06"
-                        ElseIf Form1.DataGridViewX2.Rows.Item(0).Cells(1).Value = "258" Then
+                        ElseIf Form1.DataGridViewX2.Rows.Item(0).Cells(2).Value = "258" Then
                             ' Exits before the remaining words are stored and before the parameter
                             ' page is refreshed. The port is closed here because the Close at the
                             ' end of the method is skipped.

@@ -155,7 +155,7 @@ Partial Public Class Form1
                         ' back to settings.
                         If DataGridViewX2.Rows(0).Cells(2).Value = "262" Then
                             LabelX15.Text = "Versione Firmware: 1.06"
-                        ElseIf DataGridViewX2.Rows(0).Cells(1).Value = "258" Then
+                        ElseIf DataGridViewX2.Rows(0).Cells(2).Value = "258" Then
                             serialPort.Close()
                             Timer1.Enabled = False
                             MsgBox("Attenzione! Stai utilizzando il software LegioTool per connetterti ad una tipologia di valvola miscelatrice errata. Per maggiori informazioni chiama il numero 000/000000 o consulta il sito www.assistenza-valvole.example", MsgBoxStyle.Critical)

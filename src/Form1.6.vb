@@ -270,11 +270,11 @@ Partial Public Class Form1
         End Using
         If impostazioni.ComboBox1.Text <> "" Then
             For Each row As DataGridViewRow In Impianti.DataGridView1.Rows
-                ' Filling the grid selects row 0, so that row is deselected after the match is
-                ' selected. When the match is row 0 itself, no row stays selected.
+                ' Filling the grid selects row 0, so that row is deselected before the match is
+                ' selected.
                 If row.Cells(0).Value = impostazioni.TextBoxX2.Text Then
-                    row.Selected = True
                     Impianti.DataGridView1.Rows(0).Selected = False
+                    row.Selected = True
                     Exit For
                 End If
             Next

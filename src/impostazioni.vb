@@ -98,7 +98,7 @@ Public Class impostazioni
             Catch ex As Exception
                 Form1.Timer1.Enabled = False
                 MessageBox.Show(Me, ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                GoTo fine
+                Exit Sub
             End Try
 
             serialPort.Close()
