@@ -76,10 +76,15 @@ Public Module Banco
         Return testi
     End Function
 
+    ' The plant list beside the program (the runner, in the tests' folder).
+    Public ReadOnly FileImpianti As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ImpModBusMix.txt")
+
     ''' <summary>
-    ''' Closes every window and drops the default instances, so each test starts from new ones.
+    ''' Closes every window, drops the default instances and the plant list, so each test starts
+    ''' from new ones.
     ''' </summary>
     Public Sub Azzera()
+        IO.File.Delete(FileImpianti)
         SuUI(Sub()
                  For Each campo In GetType(MyProject.MyForms).GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance)
                      Dim f = TryCast(campo.GetValue(MyProject.Forms), Form)
@@ -90,6 +95,19 @@ Public Module Banco
                  Next
              End Sub)
     End Sub
+
+    ''' <summary>
+    ''' The pixels of an image, to tell the program's pictures apart.
+    ''' </summary>
+    Public Function Impronta(ByVal img As Image) As String
+        Using b As New Bitmap(img)
+            Dim d = b.LockBits(New Rectangle(Point.Empty, b.Size), Imaging.ImageLockMode.ReadOnly, Imaging.PixelFormat.Format32bppArgb)
+            Dim px(d.Stride * d.Height - 1) As Byte
+            Runtime.InteropServices.Marshal.Copy(d.Scan0, px, 0, px.Length)
+            b.UnlockBits(d)
+            Return Convert.ToBase64String(px)
+        End Using
+    End Function
 
     ''' <summary>
     ''' Calls a handler of the program's own by its name, as the event it handles would.

@@ -14,12 +14,9 @@ Public Class ComManualiTest
 
     ' Connects and clicks Form1's Comandi Manuali tab.
     Private Shared Function Apri(ByVal c As Controllore) As ComManuali
-        Assert.Empty(ImpostazioniTest.Entra(c))
+        ImpostazioniTest.Scheda(c, "MetroTabItem7_Click")
         Dim m As ComManuali = Nothing
-        SuUI(Sub()
-                 Evento(MyProject.Forms.Form1, "MetroTabItem7_Click")
-                 m = MyProject.Forms.ComManuali
-             End Sub)
+        SuUI(Sub() m = MyProject.Forms.ComManuali)
         Return m
     End Function
 
@@ -33,7 +30,7 @@ Public Class ComManualiTest
     <InlineData(0, 0, 0, 1, 1, "Text2")>
     <InlineData(0, 1, 1, 1, 0, "Text3")>
     Public Sub ApreConValvolaEInterruttoriDeiRegistri(ByVal r3000 As Integer, ByVal r3001 As Integer, ByVal ta As Integer, ByVal remoto As Integer, ByVal posizione As Integer, ByVal rosso As String)
-        Using c As New Controllore(ProgrammazioneTest.Con(3000, r3000, 3001, r3001, 3002, ta, 3003, remoto))
+        Using c As New Controllore(Con(3000, r3000, 3001, r3001, 3002, ta, 3003, remoto))
             Dim m = Apri(c)
             SuUI(Sub()
                      Assert.True(m.Visible)
@@ -53,7 +50,7 @@ Public Class ComManualiTest
     ' only when its value changes, so each position follows one that wrote another pair.
     <Fact>
     Public Sub LancettaScriveComandiPompaECaldaia()
-        Using c As New Controllore(ProgrammazioneTest.Con(3000, 0, 3001, 1))
+        Using c As New Controllore(Con(3000, 0, 3001, 1))
             Dim m = Apri(c)
             For Each passo In {"2 3000=1 3001=0", "1 3000=0 3001=0", "0 3000=0 3001=1"}
                 SuUI(Sub() Lancetta(m).Value = CDbl(passo.Substring(0, 1)))
@@ -64,7 +61,7 @@ Public Class ComManualiTest
 
     <Fact>
     Public Sub ImmaginiSpostanoLaLancettaEScrivono()
-        Using c As New Controllore(ProgrammazioneTest.Con(3000, 0, 3001, 1))
+        Using c As New Controllore(Con(3000, 0, 3001, 1))
             Dim m = Apri(c)
             For Each passo In {"3 2 3000=1 3001=0", "2 1 3000=0 3001=0", "1 0 3000=0 3001=1"}
                 SuUI(Sub()
@@ -78,7 +75,7 @@ Public Class ComManualiTest
 
     <Fact>
     Public Sub InterruttoriScrivonoTAERemoto()
-        Using c As New Controllore(ProgrammazioneTest.Con(3002, 1, 3003, 0))
+        Using c As New Controllore(Con(3002, 1, 3003, 0))
             Dim m = Apri(c)
             For Each passo In {"5 0 3002=0", "4 1 3002=0 3003=1", "5 1 3002=1 3003=1", "4 0 3002=1 3003=0"}
                 SuUI(Sub()
@@ -92,7 +89,7 @@ Public Class ComManualiTest
 
     <Fact>
     Public Sub HomeRicaricaETornaAForm1()
-        Using c As New Controllore(ProgrammazioneTest.Con(3000, 1, 3001, 0, 3002, 1, 3003, 0))
+        Using c As New Controllore(Con(3000, 1, 3001, 0, 3002, 1, 3003, 0))
             Dim m = Apri(c)
             SuUI(Sub()
                      Dim f = MyProject.Forms.Form1

@@ -10,10 +10,9 @@ Public Class CronologiaTest
 
     ' Connects, opens the Cronologia tab and clicks Leggi; returns the values column of the grid.
     Private Shared Function Leggi(ByVal c As Controllore) As List(Of String)
-        Assert.Empty(ImpostazioniTest.Entra(c))
+        ImpostazioniTest.Scheda(c, "MetroTabItem8_Click")
         Dim valori As New List(Of String)
         Assert.Empty(ConDialoghi(Sub()
-                                     Evento(MyProject.Forms.Form1, "MetroTabItem8_Click")
                                      Dim cr = MyProject.Forms.Cronologia
                                      Assert.True(cr.Visible)
                                      cr.ButtonX1.PerformClick()

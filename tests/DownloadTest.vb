@@ -14,9 +14,8 @@ Public Class DownloadTest
     ' Connects, opens the Parametri tab and clicks one of its buttons, which opens download; then
     ' runs azione on download (on the UI thread) and returns the texts of the boxes it opened.
     Private Shared Function Clic(ByVal c As Controllore, ByVal pulsante As String, ByVal azione As Action(Of download), Optional ByVal risposta As String = "") As List(Of String)
-        Assert.Empty(ImpostazioniTest.Entra(c))
+        ImpostazioniTest.Scheda(c, "MetroTabItem2_Click")
         SuUI(Sub()
-                 Evento(MyProject.Forms.Form1, "MetroTabItem2_Click")
                  CType(MyProject.Forms.Parametri.Controls.Find(pulsante, True)(0), Button).PerformClick()
              End Sub)
         Return ConDialoghi(Sub() azione(MyProject.Forms.download), risposta)

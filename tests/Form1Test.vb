@@ -9,15 +9,6 @@ Public Class Form1Test
         Azzera()
     End Sub
 
-    ' The stand-in's registers with the changes given as "register=value register=value ...".
-    Private Shared Function Con(ByVal modifiche As String) As Dictionary(Of Integer, Integer)
-        Dim valori = Registri.Base()
-        For Each m In modifiche.Split({" "c}, StringSplitOptions.RemoveEmptyEntries)
-            valori(CInt(m.Split("="c)(0))) = CInt(m.Split("="c)(1))
-        Next
-        Return valori
-    End Function
-
     ' Connects through impostazioni to a stand-in with its own registers; later ticks are served
     ' by new stand-ins on the same port.
     Private Shared Function Connetti() As Form1
@@ -39,19 +30,12 @@ Public Class Form1Test
         Return Text.RegularExpressions.Regex.Replace(CStr(testo), "\s+", " ").Trim()
     End Function
 
-    ' Which of the program's diagrams the picture is, comparing their pixels as PNG bytes (of a
-    ' 32-bit copy: the 8-bit pictures leave their row padding unset).
+    ' Which of the program's diagrams the picture is, by its pixels.
     Private Shared Function Schema(ByVal immagine As Image) As String
-        Dim png = Function(i As Image)
-                      Using m As New MemoryStream(), copia As New Bitmap(i)
-                          copia.Save(m, Imaging.ImageFormat.Png)
-                          Return Convert.ToBase64String(m.ToArray())
-                      End Using
-                  End Function
         Dim nomi = {"p2_zero_schema_01", "p2_zero_schema_02", "p2_zero_schema_03", "p2_zero_schema_04", "p2_1_schema_01",
                     "P2_1_schema_02", "P2_1_schema_03", "P2_1_schema_04", "P2_1_schema_05", "P2_1_schema_06"}
-        Dim cercato = png(immagine)
-        Return nomi.FirstOrDefault(Function(n) png(CType(Global.ClimaPDC.My.Resources.Resources.ResourceManager.GetObject(n), Image)) = cercato)
+        Dim cercato = Impronta(immagine)
+        Return nomi.FirstOrDefault(Function(n) Impronta(CType(Global.ClimaPDC.My.Resources.Resources.ResourceManager.GetObject(n), Image)) = cercato)
     End Function
 
     <Fact>

@@ -9,7 +9,7 @@ Public Class ImpiantiTest
 
     ' Writes the plant list, connects (node 5) and opens Form1's Impianti tab.
     Private Shared Function ApriImpianti(ByVal righe As String) As Impianti
-        IO.File.WriteAllText(ImpostazioniTest.FileImpianti, righe)
+        IO.File.WriteAllText(FileImpianti, righe)
         Using c As New Controllore(Registri.Base())
             Assert.Empty(ImpostazioniTest.Entra(c, True))
         End Using
@@ -56,14 +56,14 @@ Public Class ImpiantiTest
                                         finestra.ButtonX1.PerformClick()
                                     End Sub)
             Assert.Equal({"Inserire il nodo (numero) e il nome dell'impianto"}, testi)
-            Assert.Equal(prima, IO.File.ReadAllText(ImpostazioniTest.FileImpianti))
+            Assert.Equal(prima, IO.File.ReadAllText(FileImpianti))
         Next
         Assert.Empty(ConDialoghi(Sub()
                                      finestra.TextBox1.Text = "7"
                                      finestra.TextBox2.Text = "Scuola Verdi"
                                      finestra.ButtonX1.PerformClick()
                                  End Sub))
-        Assert.Equal(prima & "7,Scuola Verdi" & vbCrLf, IO.File.ReadAllText(ImpostazioniTest.FileImpianti))
+        Assert.Equal(prima & "7,Scuola Verdi" & vbCrLf, IO.File.ReadAllText(FileImpianti))
         SuUI(Sub() Assert.Equal({"3,Casa Bianchi", "7,Scuola Verdi"}, Righe(finestra)))
     End Sub
 End Class

@@ -5,7 +5,6 @@ Public Class ImpostazioniTest
     Implements IDisposable
 
     ' The plant list that the program keeps beside its exe (the runner's folder in the tests).
-    Friend Shared ReadOnly FileImpianti As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ImpModBusMix.txt")
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Azzera()
@@ -23,6 +22,12 @@ Public Class ImpostazioniTest
                                If fermaPolling Then MyProject.Forms.Form1.Timer1.Enabled = False
                            End Sub)
     End Function
+
+    ' Connects and clicks the Form1 tab whose handler is named.
+    Friend Shared Sub Scheda(ByVal c As Controllore, ByVal gestore As String)
+        Assert.Empty(Entra(c))
+        SuUI(Sub() Evento(MyProject.Forms.Form1, gestore))
+    End Sub
 
     <Fact>
     Public Sub CaricaPorteNodoEImpianti()

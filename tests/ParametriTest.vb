@@ -13,9 +13,8 @@ Public Class ParametriTest
     <InlineData("MetroTabItem3_Click_2")>
     Public Sub TabCopiaLeTreGriglie(ByVal gestore As String)
         Using c As New Controllore(Registri.Base())
-            Assert.Empty(ImpostazioniTest.Entra(c))
+            ImpostazioniTest.Scheda(c, gestore)
             SuUI(Sub()
-                     Evento(MyProject.Forms.Form1, gestore)
                      Dim p = MyProject.Forms.Parametri
                      Assert.True(p.Visible)
                      Assert.Equal(16, p.StatoDgv.Rows.Count)
@@ -38,9 +37,8 @@ Public Class ParametriTest
     <InlineData("ButtonX2", "Importa Parametri")>
     Public Sub PulsanteApreDownload(ByVal pulsante As String, ByVal testo As String)
         Using c As New Controllore(Registri.Base())
-            Assert.Empty(ImpostazioniTest.Entra(c))
+            ImpostazioniTest.Scheda(c, "MetroTabItem2_Click")
             SuUI(Sub()
-                     Evento(MyProject.Forms.Form1, "MetroTabItem2_Click")
                      Dim p = MyProject.Forms.Parametri
                      CType(p.Controls.Find(pulsante, True)(0), Button).PerformClick()
                      Assert.False(p.Visible)

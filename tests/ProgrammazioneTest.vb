@@ -14,15 +14,6 @@ Public Class ProgrammazioneTest
         Azzera()
     End Sub
 
-    ' The stand-in's registers with the given register, value pairs changed.
-    Friend Shared Function Con(ParamArray coppie() As Integer) As Dictionary(Of Integer, Integer)
-        Dim r = Registri.Base()
-        For i = 0 To coppie.Length - 1 Step 2
-            r(coppie(i)) = coppie(i + 1)
-        Next
-        Return r
-    End Function
-
     ' The registers the program wrote, as "register=value" in register order.
     Friend Shared Function Scritti(ByVal c As Controllore) As String
         Return String.Join(" ", c.Scritti().OrderBy(Function(r) r.Key).Select(Function(r) r.Key & "=" & r.Value))
@@ -30,32 +21,19 @@ Public Class ProgrammazioneTest
 
     ' Connects and clicks Form1's Programmazione tab.
     Private Shared Function Apri(ByVal c As Controllore) As Programmazione
-        Assert.Empty(ImpostazioniTest.Entra(c))
+        ImpostazioniTest.Scheda(c, "MetroTabItem6_Click")
         Dim p As Programmazione = Nothing
-        SuUI(Sub()
-                 Evento(MyProject.Forms.Form1, "MetroTabItem6_Click")
-                 p = MyProject.Forms.Programmazione
-             End Sub)
+        SuUI(Sub() p = MyProject.Forms.Programmazione)
         Return p
     End Function
 
     ' The time SceltaOra's four digit pictures show ("0959"), matched by pixels with the digit images.
     Private Shared Function Cifre(ByVal s As SceltaOra) As String
-        If cifra Is Nothing Then cifra = Enumerable.Range(0, 10).Select(Function(d) Pixel(CType(Global.ClimaPDC.My.Resources.ResourceManager.GetObject("_" & d), Image))).ToList()
-        Return String.Concat({s.Pic1, s.Pic2, s.pic33, s.Pic4}.Select(Function(pic) cifra.IndexOf(Pixel(pic.Image)).ToString()))
+        If cifra Is Nothing Then cifra = Enumerable.Range(0, 10).Select(Function(d) Impronta(CType(Global.ClimaPDC.My.Resources.ResourceManager.GetObject("_" & d), Image))).ToList()
+        Return String.Concat({s.Pic1, s.Pic2, s.pic33, s.Pic4}.Select(Function(pic) cifra.IndexOf(Impronta(pic.Image)).ToString()))
     End Function
 
     Private Shared cifra As List(Of String)
-
-    Private Shared Function Pixel(ByVal img As Image) As String
-        Using b As New Bitmap(img)
-            Dim d = b.LockBits(New Rectangle(Point.Empty, b.Size), Imaging.ImageLockMode.ReadOnly, Imaging.PixelFormat.Format32bppArgb)
-            Dim px(d.Stride * d.Height - 1) As Byte
-            Runtime.InteropServices.Marshal.Copy(d.Scan0, px, 0, px.Length)
-            b.UnlockBits(d)
-            Return Convert.ToBase64String(px)
-        End Using
-    End Function
 
     <Fact>
     Public Sub ApreConICampiDeiRegistri()

@@ -12,4 +12,22 @@ Public Module Registri
         Next
         Return registri
     End Function
+
+    ''' <summary>
+    ''' The base registers with the given register, value pairs changed.
+    ''' </summary>
+    Public Function Con(ParamArray coppie() As Integer) As Dictionary(Of Integer, Integer)
+        Dim r = Base()
+        For i = 0 To coppie.Length - 1 Step 2
+            r(coppie(i)) = coppie(i + 1)
+        Next
+        Return r
+    End Function
+
+    ''' <summary>
+    ''' The same, with the changes written "register=value register=value ...".
+    ''' </summary>
+    Public Function Con(ByVal modifiche As String) As Dictionary(Of Integer, Integer)
+        Return Con(modifiche.Split({" "c, "="c}, StringSplitOptions.RemoveEmptyEntries).Select(Function(x) CInt(x)).ToArray())
+    End Function
 End Module
