@@ -158,7 +158,7 @@ Public Class Cronologia
     End Sub
 
     Private Sub Cronologia_Activated(sender As System.Object, e As System.EventArgs) Handles Me.Activated
-        Label9.Text = "Nodo Modbus: 5"
+        Label9.Text = "Nodo Modbus: " & impostazioni.TextBoxX2.Text
     End Sub
 
     Private Sub ButtonX1_Click(sender As System.Object, e As System.EventArgs) Handles ButtonX1.Click

@@ -359,7 +359,7 @@ Chiusura:
         serialPort.Close()
     End Sub
 
-    Private Sub Carica_Tab_Parametri()
+    Public Sub Carica_Tab_Parametri()
 
 
         Dim slaveAddress As Byte
@@ -475,7 +475,7 @@ Chiusura:
 
             MsgBox("Device not found", MsgBoxStyle.Critical, "Comication Error")
             Call impostazioni.Show()
-            ' Set only on this path; no other path resets it.
+            ' Set only on this path: entra then closes this Form1, and the next one loads anew.
             errore = 1
             Me.Hide()
 

@@ -17,7 +17,7 @@ Public Class Programmazione
         Form1.DataGridViewX4.Visible = False
 
         ' Parameters are reloaded from the device before control returns to Form1.
-        Carica_Tab_Parametri()
+        Form1.Carica_Tab_Parametri()
         Grafico.Close()
         Form1.Timer1.Enabled = True
 
@@ -653,7 +653,7 @@ Chiusura:
         CLOSESTARGATE()
 
         ' Reloads the parameter table so the grid shows what the device now holds.
-        Carica_Tab_Parametri()
+        Form1.Carica_Tab_Parametri()
 
         MsgBox("Memorizzata la data impostata")
         Exit Sub

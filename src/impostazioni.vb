@@ -103,6 +103,8 @@ Public Class impostazioni
 
             serialPort.Close()
 
+            ' A Form1 hidden by a lost connection is closed, so that a new one loads from the device.
+            If Form1.errore = 1 Then Form1.Close()
             Form1.Show()
             ' When Form1 sets errore to 1, it is closed and this window is shown again.
             If Form1.errore = 1 Then

@@ -84,7 +84,8 @@ Public Class CronologiaTest
     ' Esporta writes node and plant, the headers and a line for each cycle.
     <Fact>
     Public Sub EsportaRiempieIlFoglio()
-        Using c As New Controllore(Registri.Base())
+        IO.File.WriteAllText(FileImpianti, "7,Scuola" & vbCrLf)
+        Using c As New Controllore(Registri.Base(), 7)
             Leggi(c)
             Attendi(Function() MyProject.Forms.Cronologia.Label9.Text <> "Label9")
             Dim prima = Date.UtcNow.AddSeconds(-1)
@@ -98,7 +99,7 @@ Public Class CronologiaTest
             End Using
             csv.Delete()
             Assert.Equal(7, righe.Count)
-            Assert.Equal({"Nodo Modbus: 5", "Impianto:", "", ""}, righe(0))
+            Assert.Equal({"Nodo Modbus: 7", "Impianto: Scuola", "", ""}, righe(0))
             Assert.Equal({"Giorno / Mese", "Anno", "Ore:Minuti PDC", "Ore:Minuti Caldaia"}, righe(1))
             Assert.Equal({"'08/12", "2025", "06:30", "02:15"}, righe(2))
             Assert.Equal({"'12/12", "2025", "08:00", "00:40"}, righe(6))

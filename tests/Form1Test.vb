@@ -193,6 +193,15 @@ Public Class Form1Test
                      Assert.Equal("Errore di COMUNICAZIONE", imp.LabelItem1.Text)
                  End Sub)
         End Using
+        ' The first entra reads the device anew.
+        Using c As New Controllore(Con("11=60"))
+            Assert.Empty(ImpostazioniTest.Entra(c, True))
+            SuUI(Sub()
+                     Dim nuovo = MyProject.Forms.Form1
+                     Assert.True(nuovo.Visible)
+                     Assert.Equal("60", Letto(nuovo.DataGridViewX2.Rows(11).Cells(2).Value))
+                 End Sub)
+        End Using
     End Sub
 
     <Fact>

@@ -103,7 +103,8 @@ Public Class ProgrammazioneTest
 
     <Fact>
     Public Sub ScriviMetteOreEMinutiNelRegistro1000()
-        Using c As New Controllore(Registri.Base())
+        ' On the 1st of a month; the reload fills Form1's grid as Form1 reads it.
+        Using c As New Controllore(Con(1001, 3, 1002, 1, 1004, 2026))
             Dim p = Apri(c)
             Dim testi = ConDialoghi(Sub()
                                         p.TextBox22.Text = "23:59"
@@ -111,8 +112,14 @@ Public Class ProgrammazioneTest
                                     End Sub)
             Assert.Equal({"Memorizzata la data impostata"}, testi)
             Assert.Equal("1000=" & (23 * 256 + 59), Scritti(c))
+            SuUI(Sub() Assert.Equal({"23:59", "3", "1", "2026"}, Parametri(MyProject.Forms.Form1, 0, 1, 2, 4)))
         End Using
     End Sub
+
+    ' What Form1's parameter grid shows in the given rows.
+    Private Shared Function Parametri(ByVal f As Form1, ParamArray righe() As Integer) As String()
+        Return righe.Select(Function(r) CStr(f.DataGridViewX1.Rows(r).Cells(2).Value).Trim()).ToArray()
+    End Function
 
     <Fact>
     Public Sub SceltaOraCambiaOreEMinutiEConferma()
@@ -223,16 +230,18 @@ Public Class ProgrammazioneTest
 
     <Fact>
     Public Sub HomeRicaricaETornaAForm1()
-        Using c As New Controllore(Con(1009, 65531))
+        ' On the 2nd of a month; Form1's grid is reloaded as Form1 reads it.
+        Using c As New Controllore(Con(1001, 3, 1002, 2, 1004, 2026, 1009, 65531))
             Dim p = Apri(c)
             SuUI(Sub()
                      Dim f = MyProject.Forms.Form1
-                     f.DataGridViewX1.Rows(9).Cells(2).Value = Nothing
-                     f.DataGridViewX1.Rows(10).Cells(2).Value = Nothing
+                     For Each r As DataGridViewRow In f.DataGridViewX1.Rows
+                         r.Cells(2).Value = Nothing
+                     Next
                      p.ButtonX10.PerformClick()
                      Assert.False(p.Visible)
                      Assert.Equal({True, True, True}, {f.Visible, f.Enabled, f.Timer1.Enabled})
-                     Assert.Equal({-5, 50}, {CInt(f.DataGridViewX1.Rows(9).Cells(2).Value), CInt(f.DataGridViewX1.Rows(10).Cells(2).Value)})
+                     Assert.Equal({"3", "2", "2026", "65531", "50"}, Parametri(f, 1, 2, 4, 9, 10))
                  End Sub)
         End Using
     End Sub
