@@ -99,8 +99,8 @@ Public Class ComManuali
     Dim serialPort As SerialPort = Nothing
     ''' <summary>
     ''' Each call replaces serialPort with a new instance and does not close the previous one, so
-    ''' every call must be paired with CLOSESTARGATE before the next. On failure only a message is
-    ''' shown and the caller goes on.
+    ''' every call must be paired with CLOSESTARGATE before the next. On failure a message is shown
+    ''' and the port stays closed, so the caller stops.
     ''' </summary>
     Private Sub OPENSTARGATE()
         Try
@@ -178,8 +178,9 @@ Public Class ComManuali
             ' @circa riformatto la risposta in modo da  estrarre il dato reale 
             Dim data As Byte() = New Byte(response.Length - 5) {}
             ' response has one element more than BytesToRead, because New Byte(n) has n + 1
-            ' elements. For 6 registers the device sends 3 + 12 + 2 = 17 bytes. data then gets 14
-            ' bytes copied from offset 3: the 12 register bytes followed by the 2 CRC bytes.
+            ' elements. For 7 words the device sends 3 + 14 + 2 = 19 bytes. data then gets 16
+            ' bytes copied from offset 3: the 14 register bytes followed by the 2 CRC bytes, which
+            ' make word 7, an odd word that is not stored.
             Array.Copy(response, 3, data, 0, data.Length)
 
             ' @circa converto il dato da byte array a array di word 
@@ -238,6 +239,7 @@ Public Class ComManuali
         If Form1.Enabled = False Then
 
             OPENSTARGATE()
+            If Not serialPort.IsOpen Then Exit Sub
             ' The string converts as decimal, so this is register 3002, in the same numbering as
             ' &HBB8 (3000) in the control load.
             Dim startAddress As UInt16 = "3002"
@@ -274,6 +276,7 @@ Public Class ComManuali
                 ' reopened between them. Between the two frames the device holds the new 3000 with
                 ' the old 3001.
                 OPENSTARGATE()
+                If Not serialPort.IsOpen Then Exit Sub
                 Dim startAddress As UInt16 = "3000"
                 Dim values As UInt16() = New UInt16() {0}
                 Dim data As Byte() = DataType.Word.ToByteArray(values)
@@ -292,6 +295,7 @@ Public Class ComManuali
                 PictureBox2.Image = My.Resources.MIXSEL2
                 PictureBox3.Image = My.Resources.COLDNOSEL
                 OPENSTARGATE()
+                If Not serialPort.IsOpen Then Exit Sub
                 Dim startAddress As UInt16 = "3000"
                 Dim values As UInt16() = New UInt16() {0}
                 Dim data As Byte() = DataType.Word.ToByteArray(values)
@@ -310,6 +314,7 @@ Public Class ComManuali
                 PictureBox3.Image = My.Resources.COLDSEL
                 PictureBox1.Image = My.Resources.HOTNOSEL
                 OPENSTARGATE()
+                If Not serialPort.IsOpen Then Exit Sub
                 Dim startAddress As UInt16 = "3000"
                 Dim values As UInt16() = New UInt16() {1}
                 Dim data As Byte() = DataType.Word.ToByteArray(values)
@@ -335,6 +340,7 @@ Public Class ComManuali
         Dim functionCode As Byte = &H10
         If Form1.Enabled = False Then
             OPENSTARGATE()
+            If Not serialPort.IsOpen Then Exit Sub
             ' Same one-register write as SwitchButton5, on register 3003.
             Dim startAddress As UInt16 = "3003"
             valore = SwitchButton4.Value
@@ -393,8 +399,8 @@ Public Class ComManuali
 
             ' @circa riformatto la risposta in modo da  estrarre il dato reale 
             Dim data As Byte() = New Byte(response.Length - 5) {}
-            ' For 30 registers the reply is 3 + 60 + 2 = 65 bytes, and data holds the 62 bytes
-            ' from offset 3 on.
+            ' For 31 words the reply is 3 + 62 + 2 = 67 bytes, and data holds the 64 bytes from
+            ' offset 3 on; the last two, the CRC, make word 31, an odd word that is not stored.
             Array.Copy(response, 3, data, 0, data.Length)
 
             ' @circa converto il dato da byte array a array di word 
@@ -637,6 +643,7 @@ Public Class ComManuali
         Dim functionCode As Byte = &H10
         GaugeControl1.LinearScales("Scale1").Pointers("Marker").Value = 0
         OPENSTARGATE()
+        If Not serialPort.IsOpen Then Exit Sub
         Dim startAddress As UInt16 = "3000"
         Dim values As UInt16() = New UInt16() {0}
         Dim data As Byte() = DataType.Word.ToByteArray(values)
@@ -661,6 +668,7 @@ Public Class ComManuali
         Dim functionCode As Byte = &H10
         GaugeControl1.LinearScales("Scale1").Pointers("Marker").Value = 1
         OPENSTARGATE()
+        If Not serialPort.IsOpen Then Exit Sub
         Dim startAddress As UInt16 = "3000"
         Dim values As UInt16() = New UInt16() {0}
         Dim data As Byte() = DataType.Word.ToByteArray(values)
@@ -685,6 +693,7 @@ Public Class ComManuali
         Dim functionCode As Byte = &H10
         GaugeControl1.LinearScales("Scale1").Pointers("Marker").Value = 2
         OPENSTARGATE()
+        If Not serialPort.IsOpen Then Exit Sub
         Dim startAddress As UInt16 = "3000"
         Dim values As UInt16() = New UInt16() {1}
         Dim data As Byte() = DataType.Word.ToByteArray(values)

@@ -165,13 +165,13 @@ Public Class Cronologia
         ' Reading runs on the UI thread with at least 13 waits of 100 ms. Export and chart stay
         ' disabled until a read has filled the grid.
         ButtonX1.Enabled = False
-        Carica_Dati()
+        Dim letto As Boolean = Carica_Dati()
         ButtonX1.Enabled = True
-        ButtonX3.Enabled = True
-        ButtonX4.Enabled = True
+        ButtonX3.Enabled = letto
+        ButtonX4.Enabled = letto
     End Sub
 
-    Private Sub Carica_Dati()
+    Private Function Carica_Dati() As Boolean
         DataGridViewX1.Visible = False
         Tabella_Cronologia()
         ' This overrides the initial 64. The request size (ari = 31) and the row offset lettura /
@@ -184,7 +184,7 @@ Public Class Cronologia
         Catch ex As Exception
             MessageBox.Show(Me, ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             DataGridViewX1.Visible = True
-            Exit Sub
+            Return False
         End Try
         ' predispone i dati time out e numero dati
         Dim i As Integer
@@ -317,7 +317,8 @@ Public Class Cronologia
             Next
         End If
         DataGridViewX1.Visible = True
-    End Sub
+        Return True
+    End Function
 
     Private Sub DataGridViewx1_CellPainting(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellPaintingEventArgs) Handles DataGridViewX1.CellPainting
         Using gridBrush As Brush = New SolidBrush(Me.DataGridViewX1.GridColor), _

@@ -37,7 +37,7 @@ Partial Public Class Form1
 
         ' Each pass reads one weekly record and stores its date in vetdata. The scan stops early
         ' at the first empty record, at label 100.
-        For i = 0 To 52 'cerca data piu vecchia TUTTE LE SETTIMANE
+        For i = 0 To 51 'cerca data piu vecchia TUTTE LE SETTIMANE
             Dim indirizzo_slave As Byte = My.Settings.indirizzo
             Dim codfunz As Byte = 3
             If i = 0 Then
@@ -148,7 +148,7 @@ Partial Public Class Form1
 100:    Dim datap As Date
         ' Starting from today means any earlier record replaces it. If no record is older, datap
         ' stays at today.
-        datap = Format(Now, "dd/MM/yyyy")
+        datap = Today
         ' The last slot is left out. After an early stop, that slot belongs to the empty record
         ' and was never filled.
         For k = 0 To UBound(vetdata) - 1
@@ -305,10 +305,10 @@ Partial Public Class Form1
                                 LabelX21.Text = "CAL"
                             ElseIf DataGridViewX4.Rows(1).Cells(2).Value = 1 Then
                                 LabelX21.Text = "MAN-CAL"
-                                PictureBox1.Image = My.Resources.p2_1_schema_01
+                                PictureBox1.Image = My.Resources.P2_1_schema_04
                             ElseIf DataGridViewX4.Rows(0).Cells(2).Value = 1 Then
                                 LabelX21.Text = "MAN-PDC"
-
+                                PictureBox1.Image = My.Resources.p2_1_schema_01
                             End If
                         Else
                             LabelX21.Text = DataGridViewX2.Rows(10).Cells(2).Value
@@ -320,7 +320,7 @@ Partial Public Class Form1
                                 LabelX21.Text = "PDC"
                             ElseIf DataGridViewX4.Rows(1).Cells(2).Value = 1 Then
                                 LabelX21.Text = "MAN-CAL"
-                                PictureBox1.Image = My.Resources.p2_1_schema_01
+                                PictureBox1.Image = My.Resources.P2_1_schema_04
                             ElseIf DataGridViewX4.Rows(0).Cells(2).Value = 1 Then
                                 LabelX21.Text = "MAN-PDC"
 

@@ -24,7 +24,7 @@ Partial Public Class Form1
         Catch ex As Exception
             Timer1.Enabled = False
             MessageBox.Show(Me, ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-
+            Exit Sub
         End Try
 
         Dim slave As Byte
@@ -66,7 +66,7 @@ Partial Public Class Form1
 
             For Each p As UInt16 In float
 
-                ricevuto = String.Format("{0}" + ControlChars.NewLine, p)
+                ricevuto = String.Format("{0}", p)
 
                 ' Only even word positions are mapped to controls; odd positions are skipped.
                 If i = "0" Then
@@ -188,6 +188,7 @@ Partial Public Class Form1
         ' &HBB8 is register address 3000.
         dato = &HBB8
         OPENSTARGATE()
+        If Not serialPort.IsOpen Then Exit Sub
         msg = ReadHolingRegisters(slave, comando, dato, lenght)
 
         ' Shows the request bytes as sent.

@@ -202,10 +202,10 @@ Partial Public Class Form1
                                 LabelX21.Text = "CAL"
                             ElseIf DataGridViewX4.Rows(1).Cells(2).Value = 1 Then
                                 LabelX21.Text = "MAN-CAL"
-                                PictureBox1.Image = My.Resources.p2_1_schema_01
+                                PictureBox1.Image = My.Resources.P2_1_schema_04
                             ElseIf DataGridViewX4.Rows(0).Cells(2).Value = 1 Then
                                 LabelX21.Text = "MAN-PDC"
-
+                                PictureBox1.Image = My.Resources.p2_1_schema_01
                             End If
                         Else
                             LabelX21.Text = DataGridViewX2.Rows(10).Cells(2).Value
@@ -218,7 +218,7 @@ Partial Public Class Form1
                                 LabelX21.Text = "PDC"
                             ElseIf DataGridViewX4.Rows(1).Cells(2).Value = 1 Then
                                 LabelX21.Text = "MAN-CAL"
-                                PictureBox1.Image = My.Resources.p2_1_schema_01
+                                PictureBox1.Image = My.Resources.P2_1_schema_04
                             ElseIf DataGridViewX4.Rows(0).Cells(2).Value = 1 Then
                                 LabelX21.Text = "MAN-PDC"
                             End If

@@ -169,8 +169,9 @@ Partial Public Class Form1
         Dim ordinata As Double
         Dim i As Integer
         ' The label text must end with a two-character unit and the rest must parse as a number.
-        ' For example, "21.50°C" becomes 21.5. Shorter or non-numeric text raises an error on this
-        ' tick.
+        ' For example, "21.50°C" becomes 21.5. A label reading "AL1" adds no point, as it opens no
+        ' chart.
+        If LabelX7.Text = "AL1" Then Exit Sub
         ordinata = CDbl(Trim(Microsoft.VisualBasic.Left(LabelX7.Text, Len(LabelX7.Text) - 2)))
         ascissa = TimeOfDay
         ' listax and listay are written by index together on export, so they must always grow in

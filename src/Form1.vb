@@ -79,7 +79,7 @@ Partial Public Class Form1
         ' below.
         msg(2) = startAddress \ 256  '' hi
         msg(3) = startAddress Mod 256  '' lo
-        msg(4) = numberOfPoints / 256     '' hi
+        msg(4) = numberOfPoints \ 256     '' hi
         msg(5) = numberOfPoints Mod 256   '' lo
         ' The CRC must be taken after bytes 0 to 5 are filled. It skips the last two slots, which
         ' are still zero here.

@@ -28,7 +28,8 @@ Public Class Programmazione
     Private Sub OPENSTARGATE()
         Try
             ' Each call creates a new port at 19200 baud, 8 data bits, no parity, one stop bit, on
-            ' the port named in My.Settings.seriale. A failure only shows a message.
+            ' the port named in My.Settings.seriale. A failure shows a message and leaves the port
+            ' closed, which the callers check.
             serialPort = New SerialPort(My.Settings.seriale, 19200, Parity.None, 8, StopBits.One)
             serialPort.Open()
         Catch ex As Exception
@@ -70,183 +71,190 @@ Public Class Programmazione
         ProgressBar1.Value = 0
         ProgressBar1.Value = 1
 
-        OPENSTARGATE()
+        Try
+            OPENSTARGATE()
 
 
-        Dim par1 As UShort = "1001" 'Comando valvola deviatrice acqua calda
+            Dim par1 As UShort = "1001" 'Comando valvola deviatrice acqua calda
 
-        ' Register 1001 receives ComboBox1's bound value, 1 to 7 from the table built in
-        ' Programmazione_Load, not the displayed text.
-        txt = ComboBox1.SelectedValue
+            ' Register 1001 receives ComboBox1's bound value, 1 to 7 from the table built in
+            ' Programmazione_Load, not the displayed text.
+            txt = ComboBox1.SelectedValue
 
-        Dim registeValue As UShort() = {txt}
-        Dim values1 As Byte() = Word.ToByteArray(registeValue)
+            Dim registeValue As UShort() = {txt}
+            Dim values1 As Byte() = Word.ToByteArray(registeValue)
 
 
-        Dim data As Byte() = WriteHolingRegisters(indirizzo, funkz, par1, values1)
-        serialPort.Write(data, 0, data.Length)
+            Dim data As Byte() = WriteHolingRegisters(indirizzo, funkz, par1, values1)
+            serialPort.Write(data, 0, data.Length)
 
-        CLOSESTARGATE()
+            CLOSESTARGATE()
 
-        ProgressBar1.Value = ProgressBar1.Value + 1
+            ProgressBar1.Value = ProgressBar1.Value + 1
 
 
-        OPENSTARGATE()
+            OPENSTARGATE()
 
 
-        Dim par2 As UShort = "1002" 'Data
+            Dim par2 As UShort = "1002" 'Data
 
-        txt = TextBox2.Text
+            txt = TextBox2.Text
 
-        Dim registeValue2 As UShort() = {txt}
-        Dim values2 As Byte() = Word.ToByteArray(registeValue2)
+            Dim registeValue2 As UShort() = {txt}
+            Dim values2 As Byte() = Word.ToByteArray(registeValue2)
 
-        data = WriteHolingRegisters(indirizzo, funkz, par2, values2)
-        serialPort.Write(data, 0, data.Length)
+            data = WriteHolingRegisters(indirizzo, funkz, par2, values2)
+            serialPort.Write(data, 0, data.Length)
 
-        CLOSESTARGATE()
+            CLOSESTARGATE()
 
-        ProgressBar1.Value = ProgressBar1.Value + 1
+            ProgressBar1.Value = ProgressBar1.Value + 1
 
-        OPENSTARGATE()
+            OPENSTARGATE()
 
-        Dim par3 As UShort = "1003" 'Mese
+            Dim par3 As UShort = "1003" 'Mese
 
-        txt = ComboBox2.Text
+            txt = ComboBox2.Text
 
-        Dim registeValue3 As UShort() = {txt}
-        Dim values3 As Byte() = Word.ToByteArray(registeValue3)
+            Dim registeValue3 As UShort() = {txt}
+            Dim values3 As Byte() = Word.ToByteArray(registeValue3)
 
-        data = WriteHolingRegisters(indirizzo, funkz, par3, values3)
-        serialPort.Write(data, 0, data.Length)
+            data = WriteHolingRegisters(indirizzo, funkz, par3, values3)
+            serialPort.Write(data, 0, data.Length)
 
-        CLOSESTARGATE()
+            CLOSESTARGATE()
 
-        ProgressBar1.Value = ProgressBar1.Value + 1
+            ProgressBar1.Value = ProgressBar1.Value + 1
 
-        OPENSTARGATE()
+            OPENSTARGATE()
 
-        Dim par4 As UShort = "1004" 'Anno
+            Dim par4 As UShort = "1004" 'Anno
 
-        txt = TextBox3.Text
+            txt = TextBox3.Text
 
-        Dim registeValue4 As UShort() = {txt}
-        Dim values4 As Byte() = Word.ToByteArray(registeValue4)
+            Dim registeValue4 As UShort() = {txt}
+            Dim values4 As Byte() = Word.ToByteArray(registeValue4)
 
-        data = WriteHolingRegisters(indirizzo, funkz, par4, values4)
-        serialPort.Write(data, 0, data.Length)
+            data = WriteHolingRegisters(indirizzo, funkz, par4, values4)
+            serialPort.Write(data, 0, data.Length)
 
-        CLOSESTARGATE()
+            CLOSESTARGATE()
 
-        ProgressBar1.Value = ProgressBar1.Value + 1
+            ProgressBar1.Value = ProgressBar1.Value + 1
 
 
-        OPENSTARGATE()
+            OPENSTARGATE()
 
 
-        Dim par5 As UShort = "1005" 'Isteresi temperatura commutazione
+            Dim par5 As UShort = "1005" 'Isteresi temperatura commutazione
 
-        txt = TextBox11.Text
+            txt = TextBox11.Text
 
-        Dim registeValue5 As UShort() = {txt}
-        Dim values5 As Byte() = Word.ToByteArray(registeValue5)
+            Dim registeValue5 As UShort() = {txt}
+            Dim values5 As Byte() = Word.ToByteArray(registeValue5)
 
-        data = WriteHolingRegisters(indirizzo, funkz, par5, values5)
-        serialPort.Write(data, 0, data.Length)
+            data = WriteHolingRegisters(indirizzo, funkz, par5, values5)
+            serialPort.Write(data, 0, data.Length)
 
-        CLOSESTARGATE()
+            CLOSESTARGATE()
 
-        ProgressBar1.Value = ProgressBar1.Value + 1
+            ProgressBar1.Value = ProgressBar1.Value + 1
 
 
-        OPENSTARGATE()
+            OPENSTARGATE()
 
-        Dim par6 As UShort = "1006" 'Attivazione controllo bollitore ACS
+            Dim par6 As UShort = "1006" 'Attivazione controllo bollitore ACS
 
-        ' SwitchButton4 has ValueFalse "0" and ValueTrue "1", so the register gets 0 or 1.
-        txt = SwitchButton4.Value
-        If txt = False Then
-            txt = 0
-        ElseIf txt = True Then
-            txt = 1
-        End If
+            ' SwitchButton4 has ValueFalse "0" and ValueTrue "1", so the register gets 0 or 1.
+            txt = SwitchButton4.Value
+            If txt = False Then
+                txt = 0
+            ElseIf txt = True Then
+                txt = 1
+            End If
 
 
-        Dim registeValue6 As UShort() = {txt}
-        Dim values6 As Byte() = Word.ToByteArray(registeValue6)
+            Dim registeValue6 As UShort() = {txt}
+            Dim values6 As Byte() = Word.ToByteArray(registeValue6)
 
-        data = WriteHolingRegisters(indirizzo, funkz, par6, values6)
-        serialPort.Write(data, 0, data.Length)
+            data = WriteHolingRegisters(indirizzo, funkz, par6, values6)
+            serialPort.Write(data, 0, data.Length)
 
-        CLOSESTARGATE()
+            CLOSESTARGATE()
 
-        ProgressBar1.Value = ProgressBar1.Value + 1
+            ProgressBar1.Value = ProgressBar1.Value + 1
 
 
-        OPENSTARGATE()
+            OPENSTARGATE()
 
-        Dim par7 As UShort = "1007" 'Isteresi temp. termostato bollitore ACS
+            Dim par7 As UShort = "1007" 'Isteresi temp. termostato bollitore ACS
 
-        txt = TextBox7.Text
+            txt = TextBox7.Text
 
-        Dim registeValue7 As UShort() = {txt}
-        Dim values7 As Byte() = Word.ToByteArray(registeValue7)
+            Dim registeValue7 As UShort() = {txt}
+            Dim values7 As Byte() = Word.ToByteArray(registeValue7)
 
-        data = WriteHolingRegisters(indirizzo, funkz, par7, values7)
-        serialPort.Write(data, 0, data.Length)
+            data = WriteHolingRegisters(indirizzo, funkz, par7, values7)
+            serialPort.Write(data, 0, data.Length)
 
-        CLOSESTARGATE()
+            CLOSESTARGATE()
 
-        ProgressBar1.Value = ProgressBar1.Value + 1
+            ProgressBar1.Value = ProgressBar1.Value + 1
 
 
-        OPENSTARGATE()
+            OPENSTARGATE()
 
 
-        ' Register 1008 is not written; 1007 is followed by 1009.
-        Dim par8 As UShort = "1009" 'Setpoint commutazione
+            ' Register 1008 is not written; 1007 is followed by 1009.
+            Dim par8 As UShort = "1009" 'Setpoint commutazione
 
-        txt = TextBox1.Text
-        ' A negative setpoint is stored as its 16-bit two's complement: -5 becomes 65531. The
-        ' reader turns it back into -5 because the result is 60000 or more.
-        If txt < 0 Then
-            txt = 65536 + txt
-        End If
+            txt = TextBox1.Text
+            ' A negative setpoint is stored as its 16-bit two's complement: -5 becomes 65531. The
+            ' reader turns it back into -5 because the result is 60000 or more.
+            If txt < 0 Then
+                txt = 65536 + txt
+            End If
 
-        Dim registeValue8 As UShort() = {txt}
-        Dim values8 As Byte() = Word.ToByteArray(registeValue8)
+            Dim registeValue8 As UShort() = {txt}
+            Dim values8 As Byte() = Word.ToByteArray(registeValue8)
 
-        data = WriteHolingRegisters(indirizzo, funkz, par8, values8)
-        serialPort.Write(data, 0, data.Length)
+            data = WriteHolingRegisters(indirizzo, funkz, par8, values8)
+            serialPort.Write(data, 0, data.Length)
 
-        CLOSESTARGATE()
+            CLOSESTARGATE()
 
-        ProgressBar1.Value = ProgressBar1.Value + 1
+            ProgressBar1.Value = ProgressBar1.Value + 1
 
 
-        OPENSTARGATE()
+            OPENSTARGATE()
 
-        Dim par9 As UShort = "1010" 'Setpoint bollitore acs
+            Dim par9 As UShort = "1010" 'Setpoint bollitore acs
 
-        txt = TextBox8.Text
-        ' Same encoding as the switching setpoint. Any negative value down to -5536 stays at or
-        ' above 60000 and reads back as negative.
-        If txt < 0 Then
-            txt = 65536 + txt
-        End If
+            txt = TextBox8.Text
+            ' Same encoding as the switching setpoint. Any negative value down to -5536 stays at or
+            ' above 60000 and reads back as negative.
+            If txt < 0 Then
+                txt = 65536 + txt
+            End If
 
-        Dim registeValue9 As UShort() = {txt}
-        Dim values9 As Byte() = Word.ToByteArray(registeValue9)
+            Dim registeValue9 As UShort() = {txt}
+            Dim values9 As Byte() = Word.ToByteArray(registeValue9)
 
-        data = WriteHolingRegisters(indirizzo, funkz, par9, values9)
-        serialPort.Write(data, 0, data.Length)
+            data = WriteHolingRegisters(indirizzo, funkz, par9, values9)
+            serialPort.Write(data, 0, data.Length)
 
-        CLOSESTARGATE()
+            CLOSESTARGATE()
 
-        ProgressBar1.Value = ProgressBar1.Value + 1
+            ProgressBar1.Value = ProgressBar1.Value + 1
 
 
-        MsgBox("Scrittura avvenuta")
+            MsgBox("Scrittura avvenuta")
+        Catch ex As Exception
+            ' A port that did not open has shown its error already. The port is closed, so the
+            ' next click can open it again.
+            If serialPort.IsOpen Then MessageBox.Show(Me, ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            serialPort.Close()
+        End Try
 
         ProgressBar1.Value = 0
 
@@ -621,6 +629,7 @@ Chiusura:
         Dim a3 As Integer
 
         OPENSTARGATE()
+        If Not serialPort.IsOpen Then Exit Sub
 
         ' Register 1000 holds hours and minutes together. The hour part goes first and the minutes
         ' second in the string passed to BinToInt.

@@ -148,9 +148,8 @@ Public Class SceltaOra
         ' The same String-to-number round trip as for the minutes. For example, "09" + 1 gives
         ' "10".
         hh = hh + 1
-        ' Hours run from 0 through 24: 24 + 1 wraps to 0. The display and the confirmed text can
-        ' therefore show "24".
-        If hh = 25 Then hh = 0
+        ' Hours run from 0 through 23: 23 + 1 wraps to 0.
+        If hh = 24 Then hh = 0
         TextBox22.Text = hh + ":" + mm
 
         If Len(hh) = 1 Then
@@ -324,8 +323,8 @@ Public Class SceltaOra
         Dim mm As String = Microsoft.VisualBasic.Right(ss, Microsoft.VisualBasic.Len(ss) - (ss.IndexOf(":") + 1))
         Dim hh As String = Microsoft.VisualBasic.Left(ss, ss.IndexOf(":"))
         hh = hh - 1
-        ' 0 - 1 wraps to 24, matching the 0 to 24 range used by the "+" side.
-        If hh = -1 Then hh = 24
+        ' 0 - 1 wraps to 23, matching the 0 to 23 range used by the "+" side.
+        If hh = -1 Then hh = 23
         TextBox22.Text = hh + ":" + mm
 
         If Len(hh) = 1 Then
@@ -510,7 +509,7 @@ Public Class SceltaOra
         Dim mm As String = Microsoft.VisualBasic.Right(ss, Microsoft.VisualBasic.Len(ss) - (ss.IndexOf(":") + 1))
         Dim hh As String = Microsoft.VisualBasic.Left(ss, ss.IndexOf(":"))
         hh = hh - 1
-        If hh = -1 Then hh = 24
+        If hh = -1 Then hh = 23
         TextBox22.Text = hh + ":" + mm
 
         If Len(hh) = 1 Then
@@ -702,7 +701,7 @@ Public Class SceltaOra
         Dim mm As String = Microsoft.VisualBasic.Right(ss, Microsoft.VisualBasic.Len(ss) - (ss.IndexOf(":") + 1))
         Dim hh As String = Microsoft.VisualBasic.Left(ss, ss.IndexOf(":"))
         hh = hh + 1
-        If hh = 25 Then hh = 0
+        If hh = 24 Then hh = 0
         TextBox22.Text = hh + ":" + mm
 
         If Len(hh) = 1 Then

@@ -73,6 +73,10 @@ Public Class download
             Dim PathFileParam As String
             Dim _str3 As String
             PathFileParam = TxtBx_Path.Text
+            If Not File.Exists(PathFileParam) Then
+                MsgBox("Scegliere il file ", MsgBoxStyle.Critical, "Errore nell'importazione")
+                Exit Sub
+            End If
 
             Dim records As List(Of String) = New List(Of String)(File.ReadAllLines(PathFileParam))
 
@@ -87,6 +91,7 @@ Public Class download
 
                 If _array(0).Trim(""""c) > 17 And _array(0).Trim(""""c) <> "1008 " Then
                     OPENSTARGATE()
+                    If Not serialPort.IsOpen Then Exit Sub
 
                     StartAddress = _array(0).Trim(""""c)
                     If _array(0).Trim(""""c) = "1000 " Then
@@ -573,9 +578,9 @@ Public Class download
 
             MsgBox("Creato il file txt nel percorso: " & filePath, MsgBoxStyle.Information, "Comunicazione")
             myFile.Close()
-            FtpUploadFile(filePath, My.Settings.serverftp & Path.GetFileName(filePath), "guest_user", "FTP_PASSWORD_PLACEHOLDER")
-
-            MsgBox("finito upload")
+            If FtpUploadFile(filePath, My.Settings.serverftp & Path.GetFileName(filePath), "guest_user", "FTP_PASSWORD_PLACEHOLDER") Then
+                MsgBox("finito upload")
+            End If
         Else
             MsgBox("Scegliere il percorso ", MsgBoxStyle.Critical, "Errore nel salvataggio")
         End If
@@ -607,7 +612,7 @@ Public Class download
                 MsgBox("file simile trovato e cancellato")
             End If
 
-            FtpDownloadFile(filePath, My.Settings.serverftp & Path.GetFileName(filePath), "guest_user", "FTP_PASSWORD_PLACEHOLDER")
+            If Not FtpDownloadFile(filePath, My.Settings.serverftp & Path.GetFileName(filePath), "guest_user", "FTP_PASSWORD_PLACEHOLDER") Then Exit Sub
             MsgBox("finito download")
 
             path1 = filePath
@@ -623,6 +628,7 @@ Public Class download
 
                 If _array(0).Trim(""""c) > 19 And _array(0).Trim(""""c) <> "1008 " Then
                     OPENSTARGATE()
+                    If Not serialPort.IsOpen Then Exit Sub
 
                     StartAddress = _array(0).Trim(""""c)
                     If _array(0).Trim(""""c) = "1000 " Then
@@ -674,7 +680,7 @@ Public Class download
     End Sub
 
 
-    Private Sub FtpUploadFile(filetoupload As String, ftpuri As String, ftpusername As String, ftppassword As String)
+    Private Function FtpUploadFile(filetoupload As String, ftpuri As String, ftpusername As String, ftppassword As String) As Boolean
         Dim ftp As FtpWebRequest = DirectCast(WebRequest.Create(ftpuri), FtpWebRequest)
         Try
             ftp.Method = "STOR"
@@ -690,24 +696,27 @@ Public Class download
 
 
             End Using
+            Return True
         Catch ex As Exception
             MessageBox.Show(ex.Message)
-
+            Return False
         End Try
 
 
-    End Sub
+    End Function
 
-    Private Sub FtpDownloadFile(filepathpc As String, ftpuri As String, ftpusername As String, ftppassword As String)
+    Private Function FtpDownloadFile(filepathpc As String, ftpuri As String, ftpusername As String, ftppassword As String) As Boolean
         Dim ftp As FtpWebRequest = DirectCast(WebRequest.Create(ftpuri), FtpWebRequest)
         Try
             My.Computer.Network.DownloadFile(ftpuri, filepathpc, ftpusername, ftppassword)
+            Return True
         Catch ex As Exception
             MessageBox.Show(ex.Message)
+            Return False
         End Try
 
 
-    End Sub
+    End Function
 
     Private Sub download_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
         LabelX16.Text = "Nodo Modbus: " & impostazioni.TextBoxX2.Text

@@ -43,7 +43,7 @@ Public Class impostazioni
                     ComboBox1.Items.Add(imp.ToString)
 
                     ' Preselects the plant whose node matches the saved node setting.
-                    If n = TextBoxX2.Text Then
+                    If CStr(n) = TextBoxX2.Text Then
                         ComboBox1.Text = imp
                     End If
                 Loop
@@ -330,8 +330,9 @@ fine:
             serialPort.Open()
 
         Catch ex As Exception
-            ' If the port cannot be opened, the scan is skipped without a message and only the
-            ' progress bar is hidden.
+            ' If the port cannot be opened, the scan is skipped after its error and the progress
+            ' bar is hidden.
+            MessageBox.Show(Me, ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             GoTo fine
 
         End Try

@@ -49,7 +49,7 @@ Public Class scrittura
 
         'Check if the data is received correctly
         If (comPort.BytesToRead > 5) Then
-            Dim value As Byte() = New Byte(comPort.BytesToRead) {}
+            Dim value As Byte() = New Byte(comPort.BytesToRead - 1) {}
             comPort.Read(value, 0, value.Length)
             TextBox2.Text = DisplayValue(value)
             Dim buffer1 As Byte() = New Byte(value.Length - 5) {}

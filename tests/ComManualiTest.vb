@@ -87,6 +87,20 @@ Public Class ComManualiTest
         End Using
     End Sub
 
+    ' The port went away while the window is open: a picture (which moves the gauge too), the
+    ' gauge and a switch show its error alone.
+    <Fact>
+    Public Sub SenzaPortaMostraLErrore()
+        Dim m As ComManuali
+        Using c As New Controllore(Registri.Base())
+            m = Apri(c)
+        End Using
+        Dim errore = "No such file or directory"
+        Assert.Equal({errore, errore}, ConDialoghi(Sub() Evento(m, "PictureBox1_Click")))
+        Assert.Equal({errore}, ConDialoghi(Sub() Lancetta(m).Value = 1))
+        Assert.Equal({errore}, ConDialoghi(Sub() m.SwitchButton5.Value = Not m.SwitchButton5.Value))
+    End Sub
+
     <Fact>
     Public Sub HomeRicaricaETornaAForm1()
         Using c As New Controllore(Con(3000, 1, 3001, 0, 3002, 1, 3003, 0))

@@ -81,6 +81,18 @@ Public Class CronologiaTest
         End Using
     End Sub
 
+    ' The port went away after connecting: Leggi shows its error, and export and chart stay off.
+    <Fact>
+    Public Sub LeggiSenzaPortaLasciaSpentiEsportaEGrafici()
+        Using c As New Controllore(Registri.Base())
+            ImpostazioniTest.Scheda(c, "MetroTabItem8_Click")
+        End Using
+        Dim cr As Cronologia = Nothing
+        SuUI(Sub() cr = MyProject.Forms.Cronologia)
+        Assert.Equal({"No such file or directory"}, ConDialoghi(Sub() cr.ButtonX1.PerformClick()))
+        SuUI(Sub() Assert.False(cr.ButtonX3.Enabled OrElse cr.ButtonX4.Enabled))
+    End Sub
+
     ' Esporta writes node and plant, the headers and a line for each cycle.
     <Fact>
     Public Sub EsportaRiempieIlFoglio()

@@ -52,7 +52,8 @@ Public Class DownloadTest
         End Using
     End Sub
 
-    ' Every register above 17 is written but 1008; a time is packed hh*256+mm.
+    ' Every register above 17 is written but 1008; a time is packed hh*256+mm. A folder is no file
+    ' to import, and a port that went away shows its error alone.
     <Fact>
     Public Sub ImportaScriveIRegistri()
         Dim origine = Path.Combine(cartella, "importa.txt")
@@ -60,13 +61,16 @@ Public Class DownloadTest
             "1001 ; Giorno Settimana: ; 4", "1004 ; Anno: ; 2026", "1008 ; Id: ; 9", "1010 ; BoilACS SP: ; 55", "3003 ; Comando Remoto: ; 1"})
         Using c As New Controllore(Registri.Base())
             Dim testi = Clic(c, "ButtonX2", Sub(d)
+                                                d.TxtBx_Path.Text = cartella
+                                                d.ButtonX1.PerformClick()
                                                 d.TxtBx_Path.Text = origine
                                                 d.ButtonX1.PerformClick()
                                                 Assert.Equal(9, d.ProgressBar1.Value)
                                             End Sub)
-            Assert.Equal({"File importato"}, testi)
+            Assert.Equal({"Scegliere il file ", "File importato"}, testi)
             Assert.Equal(New Dictionary(Of Integer, Integer) From {{18, 7}, {1000, 12 * 256 + 45}, {1001, 4}, {1004, 2026}, {1010, 55}, {3003, 1}}, c.Scritti())
         End Using
+        Assert.Equal({"No such file or directory"}, ConDialoghi(Sub() MyProject.Forms.download.ButtonX1.PerformClick()))
     End Sub
 
     ' Upload writes the three grids to provascritto.txt in the folder and sends it to the server.
@@ -88,7 +92,8 @@ Public Class DownloadTest
         End Using
     End Sub
 
-    ' Download replaces the local provascritto.txt with the server's and imports it.
+    ' Download replaces the local provascritto.txt with the server's and imports it; with no file
+    ' on the server it shows the server's error and imports nothing.
     <Fact>
     Public Sub ScaricaDaFtpEImporta()
         File.WriteAllLines(Path.Combine(ftp, "provascritto.txt"),
@@ -101,6 +106,10 @@ Public Class DownloadTest
                                             End Sub)
             Assert.Equal({"file simile trovato e cancellato", "finito download", "File importato"}, testi)
             Assert.Equal(New Dictionary(Of Integer, Integer) From {{1000, 7 * 256 + 5}, {1009, 8}}, c.Scritti())
+            File.Delete(Path.Combine(ftp, "provascritto.txt"))
+            testi = ConDialoghi(Sub() Evento(MyProject.Forms.download, "ButtonX4_Click"))
+            Assert.Equal(2, testi.Count)
+            Assert.Equal("file simile trovato e cancellato", testi(0))
         End Using
     End Sub
 

@@ -145,11 +145,11 @@ Public Class Form1Test
             {"13=0 11=45", "p2_1_schema_01 MAN-PDC True"},
             {"13=0 11=45 10=2", "p2_1_schema_01 OFF True"},
             {"13=0 11=2 3000=0", "P2_1_schema_04 CAL True"},
-            {"13=0 11=2 3000=0 3001=1", "p2_1_schema_01 MAN-CAL True"},
-            {"13=0 11=2", "P2_1_schema_04 MAN-PDC True"},
+            {"13=0 11=2 3000=0 3001=1", "P2_1_schema_04 MAN-CAL True"},
+            {"13=0 11=2", "p2_1_schema_01 MAN-PDC True"},
             {"13=0 11=2 10=2", "P2_1_schema_04 OFF True"},
             {"13=0 11=5 3000=0", "p2_1_schema_01 PDC True"},
-            {"13=0 11=5 3000=0 3001=1", "p2_1_schema_01 MAN-CAL True"},
+            {"13=0 11=5 3000=0 3001=1", "P2_1_schema_04 MAN-CAL True"},
             {"13=0 11=5", "p2_1_schema_01 MAN-PDC True"},
             {"13=0 11=5 10=0", "p2_1_schema_01 INIT True"},
             {"13=1 3000=0", "P2_1_schema_02 PDC-RISC True"},
@@ -202,6 +202,17 @@ Public Class Form1Test
                      Assert.Equal("60", Letto(nuovo.DataGridViewX2.Rows(11).Cells(2).Value))
                  End Sub)
         End Using
+    End Sub
+
+    ' The port went away after connecting: Comandi Manuali and Programmazione show its error alone;
+    ' Form1 stays usable, and Programmazione opens with its Home.
+    <Fact>
+    Public Sub SchedeSenzaPortaMostranoLErrore()
+        Dim f = Connetti()
+        Assert.Equal({"No such file or directory"}, ConDialoghi(Sub() Evento(f, "MetroTabItem7_Click")))
+        SuUI(Sub() Assert.Equal({True, False}, {f.Enabled, MyProject.Forms.ComManuali.Visible}))
+        Assert.Equal({"No such file or directory"}, ConDialoghi(Sub() Evento(f, "MetroTabItem6_Click")))
+        SuUI(Sub() Assert.True(MyProject.Forms.Programmazione.Visible))
     End Sub
 
     <Fact>

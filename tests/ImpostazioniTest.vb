@@ -53,6 +53,15 @@ Public Class ImpostazioniTest
                      imp.ComboBox1.SelectedIndex = 1
                      Assert.Equal("5", imp.TextBoxX2.Text)
                  End Sub)
+            ' An empty node was saved: no plant is chosen.
+            Azzera()
+            IO.File.WriteAllText(FileImpianti, "3,Casa Bianchi" & vbCrLf)
+            MySettings.Default.indirizzo = ""
+            SuUI(Sub()
+                     Dim imp = MyProject.Forms.impostazioni
+                     imp.Show()
+                     Assert.Equal({"", "Casa Bianchi"}, {imp.ComboBox1.Text, CStr(imp.ComboBox1.Items(0))})
+                 End Sub)
         End Using
     End Sub
 

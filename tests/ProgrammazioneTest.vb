@@ -46,9 +46,9 @@ Public Class ProgrammazioneTest
                      Assert.False(MyProject.Forms.Form1.Visible)
                      Assert.Equal("07:05", p.TextBox22.Text)
                      Assert.Equal(3, CInt(p.ComboBox1.SelectedValue))
-                     ' What the fields show, without the line break some keep from the reply.
                      Assert.Equal({"15", "4", "2024", "59999", "-5536", "9", "-5", "45"},
-                                  {p.TextBox2, p.ComboBox2, p.TextBox3, p.TextBox11, p.TextBox7, p.TextBox6, p.TextBox1, p.TextBox8}.Select(Function(t) t.Text.Trim()))
+                                  {p.TextBox2, p.ComboBox2, p.TextBox3, p.TextBox11, p.TextBox7, p.TextBox6, p.TextBox1, p.TextBox8}.Select(Function(t) t.Text))
+                     Assert.Equal(3, p.ComboBox2.SelectedIndex)
                      Assert.False(p.SwitchButton4.Value)
                      Assert.False(p.TextBox7.Enabled Or p.TextBox8.Enabled)
                  End Sub)
@@ -82,6 +82,25 @@ Public Class ProgrammazioneTest
             Assert.Equal("1001=4 1002=21 1003=6 1004=2026 1005=4 1006=0 1007=6 1009=65531 1010=55", Scritti(c))
             SuUI(Sub() Assert.Equal("0 True True", p.ProgressBar1.Value & " " & p.ButtonX9.Enabled & " " & p.ButtonX10.Enabled))
         End Using
+    End Sub
+
+    ' A day left empty shows the error and frees the port and the buttons; a port that went away
+    ' shows its error alone, for both writes.
+    <Fact>
+    Public Sub ScrittureConErroreLiberanoPortaEPulsanti()
+        Dim p As Programmazione = Nothing
+        Dim pulsanti = Function() p.ProgressBar1.Value & " " & p.ButtonX9.Enabled & " " & p.ButtonX10.Enabled
+        Using c As New Controllore(Registri.Base())
+            p = Apri(c)
+            SuUI(Sub() p.TextBox2.Text = "")
+            Assert.Single(ConDialoghi(Sub() p.ButtonX9.PerformClick()))
+            SuUI(Sub() Assert.Equal("0 True True", pulsanti()))
+            SuUI(Sub() p.TextBox2.Text = "21")
+            Assert.Equal({"Scrittura avvenuta"}, ConDialoghi(Sub() p.ButtonX9.PerformClick()))
+        End Using
+        Assert.Equal({"No such file or directory"}, ConDialoghi(Sub() p.ButtonX9.PerformClick()))
+        SuUI(Sub() Assert.Equal("0 True True", pulsanti()))
+        Assert.Equal({"No such file or directory"}, ConDialoghi(Sub() p.ButtonX2.PerformClick()))
     End Sub
 
     <Fact>
@@ -132,14 +151,15 @@ Public Class ProgrammazioneTest
                      Assert.False(p.Enabled)
                      Assert.Equal("0959", Cifre(s))
                      ' A quick click is one step: hours + (X2) and - (X3), minutes + (X4) and - (X5),
-                     ' each to one and two digits, minutes across 59/0 both ways.
-                     For Each passo In "2 1059,2 1159,3 1059,3 0959,3 0859,2 0959,4 0900,4 0901,5 0900,5 0959,5 0958,4 0959,4 0900".Split(","c)
+                     ' each to one and two digits, hours across 23/0 and minutes across 59/0 both ways.
+                     For Each passo In ("2 1059,2 1159,3 1059,3 0959,3 0859,3 0759,3 0659,3 0559,3 0459,3 0359,3 0259,3 0159," &
+                                        "3 0059,3 2359,2 0059,4 0000,4 0001,5 0000,5 0059,5 0058,4 0059,4 0000").Split(","c)
                          Evento(s, "ButtonX" & passo(0) & "_MouseDown", topo)
                          Evento(s, "ButtonX" & passo(0) & "_MouseUp", topo)
                          Assert.Equal(passo.Substring(2), Cifre(s))
                      Next
                      s.entra.PerformClick()
-                     Assert.Equal("09:00", p.TextBox22.Text)
+                     Assert.Equal("00:00", p.TextBox22.Text)
                      Assert.True(p.Enabled)
                      Assert.False(s.Visible)
                  End Sub)
@@ -201,8 +221,7 @@ Public Class ProgrammazioneTest
                          Evento(p, campi(i).Name & "_Click")
                          Assert.True(g.Visible)
                          Assert.Equal({CDbl(x(0)), CDbl(x(1)), CDbl(attesi(i))}, {scala.MinValue, scala.MaxValue, scala.Pointers("Marker").Value})
-                         ' TextBox8 keeps the reply's line break, which Text2 repeats.
-                         Assert.Equal(attesi(i) & unita, testo.Text.Replace(vbCrLf, ""))
+                         Assert.Equal(attesi(i) & unita, testo.Text)
                          attesi(i) = (CInt(x(1)) - 1).ToString()
                          scala.Pointers("Marker").Value = CDbl(attesi(i))
                          Assert.Equal(CDbl(attesi(i)), scala.Pointers("Bar").Value)

@@ -11,14 +11,16 @@ Public Class ProtocolloTest
         Return String.Join(" ", DirectCast(frame, Byte()).Select(Function(b) b.ToString("X2")))
     End Function
 
-    ' Function 3: address, function, start and count high byte first, CRC-16 low byte first.
-    ' Cronologia asks for one register before the start it is given (9001 goes out as 9000).
+    ' Function 3: address, function, start and count high byte first (200 is 00 C8), CRC-16 low
+    ' byte first. Cronologia asks for one register before the start it is given (9001 goes out as
+    ' 9000).
     <Fact>
     Public Sub FrameDiLettura()
         SuUI(Sub()
                  Dim f = MyProject.Forms.Form1
                  Assert.Equal("05 03 00 00 00 1F 05 86", Esadecimale(f.ReadHolingRegisters(5, 3, 0, 31)))
                  Assert.Equal("F7 03 0B B8 00 07 92 9F", Esadecimale(f.ReadHolingRegisters(247, 3, 3000, 7)))
+                 Assert.Equal("05 03 00 00 00 C8 45 D8", Esadecimale(f.ReadHolingRegisters(5, 3, 0, 200)))
                  Dim cr = MyProject.Forms.Cronologia
                  Dim leggi = cr.GetType().GetMethod("ReadHolingRegisters", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                  Assert.Equal("05 03 23 28 00 1F 8E 0A", Esadecimale(leggi.Invoke(cr, {CByte(5), CByte(3), CUShort(9001), CUShort(31)})))
