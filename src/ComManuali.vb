@@ -23,7 +23,7 @@ Public Class ComManuali
     Public prog As String
 
     ' @circa funzione per scrivere gli holding register sul modbus
-    Private Function WriteHolingRegisters(ByVal slaveAddress As Byte, ByVal functionCode As Byte, ByVal startAddress As UShort, values As Byte()) As Byte()
+    Private Function WriteHoldingRegisters(ByVal slaveAddress As Byte, ByVal functionCode As Byte, ByVal startAddress As UShort, values As Byte()) As Byte()
         ' values holds two bytes per register, so its length must be even.
         Dim numOfPoints As UShort = values.Length / 2
 
@@ -88,7 +88,7 @@ Public Class ComManuali
         Next
         CRCHigh = (CRCFull >> 8) And &HFF
         CRCLow = CRCFull And &HFF
-        ' Low byte at index 0. WriteHolingRegisters copies index 0 into the second-to-last frame
+        ' Low byte at index 0. WriteHoldingRegisters copies index 0 into the second-to-last frame
         ' byte.
         CRCReturn(0) = CRCLow
         CRCReturn(1) = CRCHigh
@@ -158,7 +158,7 @@ Public Class ComManuali
         Dim inputframe As Byte() = Nothing
 
         ' @circa lettura dei dati, visualizzazione dell'invio e invio trama
-        inputframe = Form1.ReadHolingRegisters(slaveAddress, functionCode, startAddress, amount)
+        inputframe = Form1.ReadHoldingRegisters(slaveAddress, functionCode, startAddress, amount)
         Form1.txtSendMsg.Text = Form1.DisplayValue(inputframe)
         serialPort.Write(inputframe, 0, inputframe.Length)
 
@@ -254,7 +254,7 @@ Public Class ComManuali
             End If
             values = New UInt16() {valore}
             Dim data As Byte() = DataType.Word.ToByteArray(values)
-            Dim frame As Byte() = WriteHolingRegisters(slaveAddress, functionCode, startAddress, data)
+            Dim frame As Byte() = WriteHoldingRegisters(slaveAddress, functionCode, startAddress, data)
             serialPort.Write(frame, 0, frame.Length)
             CLOSESTARGATE()
         End If
@@ -280,14 +280,14 @@ Public Class ComManuali
                 Dim startAddress As UInt16 = "3000"
                 Dim values As UInt16() = New UInt16() {0}
                 Dim data As Byte() = DataType.Word.ToByteArray(values)
-                Dim frame As Byte() = WriteHolingRegisters(slaveAddress, functionCode, startAddress, data)
+                Dim frame As Byte() = WriteHoldingRegisters(slaveAddress, functionCode, startAddress, data)
                 serialPort.Write(frame, 0, frame.Length)
                 CLOSESTARGATE()
                 OPENSTARGATE()
                 startAddress = "3001"
                 values = New UInt16() {1}
                 data = DataType.Word.ToByteArray(values)
-                frame = WriteHolingRegisters(slaveAddress, functionCode, startAddress, data)
+                frame = WriteHoldingRegisters(slaveAddress, functionCode, startAddress, data)
                 serialPort.Write(frame, 0, frame.Length)
                 CLOSESTARGATE()
             ElseIf e.Pointer.Value = 1 Then
@@ -299,14 +299,14 @@ Public Class ComManuali
                 Dim startAddress As UInt16 = "3000"
                 Dim values As UInt16() = New UInt16() {0}
                 Dim data As Byte() = DataType.Word.ToByteArray(values)
-                Dim frame As Byte() = WriteHolingRegisters(slaveAddress, functionCode, startAddress, data)
+                Dim frame As Byte() = WriteHoldingRegisters(slaveAddress, functionCode, startAddress, data)
                 serialPort.Write(frame, 0, frame.Length)
                 CLOSESTARGATE()
                 OPENSTARGATE()
                 startAddress = "3001"
                 values = New UInt16() {0}
                 data = DataType.Word.ToByteArray(values)
-                frame = WriteHolingRegisters(slaveAddress, functionCode, startAddress, data)
+                frame = WriteHoldingRegisters(slaveAddress, functionCode, startAddress, data)
                 serialPort.Write(frame, 0, frame.Length)
                 CLOSESTARGATE()
             ElseIf e.Pointer.Value = 2 Then
@@ -318,14 +318,14 @@ Public Class ComManuali
                 Dim startAddress As UInt16 = "3000"
                 Dim values As UInt16() = New UInt16() {1}
                 Dim data As Byte() = DataType.Word.ToByteArray(values)
-                Dim frame As Byte() = WriteHolingRegisters(slaveAddress, functionCode, startAddress, data)
+                Dim frame As Byte() = WriteHoldingRegisters(slaveAddress, functionCode, startAddress, data)
                 serialPort.Write(frame, 0, frame.Length)
                 CLOSESTARGATE()
                 OPENSTARGATE()
                 startAddress = "3001"
                 values = New UInt16() {0}
                 data = DataType.Word.ToByteArray(values)
-                frame = WriteHolingRegisters(slaveAddress, functionCode, startAddress, data)
+                frame = WriteHoldingRegisters(slaveAddress, functionCode, startAddress, data)
                 serialPort.Write(frame, 0, frame.Length)
                 CLOSESTARGATE()
 
@@ -351,7 +351,7 @@ Public Class ComManuali
             End If
             Dim values As UInt16() = New UInt16() {valore}
             Dim data As Byte() = DataType.Word.ToByteArray(values)
-            Dim frame As Byte() = WriteHolingRegisters(slaveAddress, functionCode, startAddress, data)
+            Dim frame As Byte() = WriteHoldingRegisters(slaveAddress, functionCode, startAddress, data)
             serialPort.Write(frame, 0, frame.Length)
             CLOSESTARGATE()
         End If
@@ -381,7 +381,7 @@ Public Class ComManuali
         Dim inputframe As Byte() = Nothing
 
         ' @circa lettura dei dati, visualizzazione dell'invio e invio trama
-        inputframe = Form1.ReadHolingRegisters(slaveAddress, functionCode, startAddress, amount)
+        inputframe = Form1.ReadHoldingRegisters(slaveAddress, functionCode, startAddress, amount)
         Form1.txtSendMsg.Text = Form1.DisplayValue(inputframe)
         serialPort.Write(inputframe, 0, inputframe.Length)
 
@@ -647,14 +647,14 @@ Public Class ComManuali
         Dim startAddress As UInt16 = "3000"
         Dim values As UInt16() = New UInt16() {0}
         Dim data As Byte() = DataType.Word.ToByteArray(values)
-        Dim frame As Byte() = WriteHolingRegisters(slaveAddress, functionCode, startAddress, data)
+        Dim frame As Byte() = WriteHoldingRegisters(slaveAddress, functionCode, startAddress, data)
         serialPort.Write(frame, 0, frame.Length)
         CLOSESTARGATE()
         OPENSTARGATE()
         startAddress = "3001"
         values = New UInt16() {1}
         data = DataType.Word.ToByteArray(values)
-        frame = WriteHolingRegisters(slaveAddress, functionCode, startAddress, data)
+        frame = WriteHoldingRegisters(slaveAddress, functionCode, startAddress, data)
         serialPort.Write(frame, 0, frame.Length)
         CLOSESTARGATE()
 
@@ -672,14 +672,14 @@ Public Class ComManuali
         Dim startAddress As UInt16 = "3000"
         Dim values As UInt16() = New UInt16() {0}
         Dim data As Byte() = DataType.Word.ToByteArray(values)
-        Dim frame As Byte() = WriteHolingRegisters(slaveAddress, functionCode, startAddress, data)
+        Dim frame As Byte() = WriteHoldingRegisters(slaveAddress, functionCode, startAddress, data)
         serialPort.Write(frame, 0, frame.Length)
         CLOSESTARGATE()
         OPENSTARGATE()
         startAddress = "3001"
         values = New UInt16() {0}
         data = DataType.Word.ToByteArray(values)
-        frame = WriteHolingRegisters(slaveAddress, functionCode, startAddress, data)
+        frame = WriteHoldingRegisters(slaveAddress, functionCode, startAddress, data)
         serialPort.Write(frame, 0, frame.Length)
         CLOSESTARGATE()
 
@@ -697,14 +697,14 @@ Public Class ComManuali
         Dim startAddress As UInt16 = "3000"
         Dim values As UInt16() = New UInt16() {1}
         Dim data As Byte() = DataType.Word.ToByteArray(values)
-        Dim frame As Byte() = WriteHolingRegisters(slaveAddress, functionCode, startAddress, data)
+        Dim frame As Byte() = WriteHoldingRegisters(slaveAddress, functionCode, startAddress, data)
         serialPort.Write(frame, 0, frame.Length)
         CLOSESTARGATE()
         OPENSTARGATE()
         startAddress = "3001"
         values = New UInt16() {0}
         data = DataType.Word.ToByteArray(values)
-        frame = WriteHolingRegisters(slaveAddress, functionCode, startAddress, data)
+        frame = WriteHoldingRegisters(slaveAddress, functionCode, startAddress, data)
         serialPort.Write(frame, 0, frame.Length)
         CLOSESTARGATE()
     End Sub

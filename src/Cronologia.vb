@@ -11,7 +11,7 @@ Public Class Cronologia
         Label9.ForeColor = Color.White
     End Sub
     'Funzione che genera la sequenza modbus
-    Private Function ReadHolingRegisters(ByVal slaveAddress As Byte, ByVal functionCode As Byte, ByVal startAddress As UInt16, ByVal numberOfPoints As UInt16) As Byte()
+    Private Function ReadHoldingRegisters(ByVal slaveAddress As Byte, ByVal functionCode As Byte, ByVal startAddress As UInt16, ByVal numberOfPoints As UInt16) As Byte()
 
         ' Modbus RTU read request: address, function, start high/low, count high/low, CRC
         ' low/high.
@@ -210,7 +210,7 @@ Public Class Cronologia
             ' Math.Round(15.5) gives 16, so varc = startV + 15 and the next block starts 16
             ' registers later. With partenza 9001 the blocks start at 9001, 9017 … 9193.
             varc = (startV + (Math.Round(ari / 2, 0) - 1))
-            Dim hReg() As Byte = ReadHolingRegisters(byteV, byteF, startV, ari)
+            Dim hReg() As Byte = ReadHoldingRegisters(byteV, byteF, startV, ari)
             Form1.txtSendMsg.Text = DisplayValue(hReg)
             serialPort.Write(hReg, 0, hReg.Length)
             Thread.Sleep(100)

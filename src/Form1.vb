@@ -69,7 +69,7 @@ Partial Public Class Form1
 
 #Region "Build completa ModBUSS RTU protocol request Message"
     'Build completa ModBUSS RTU protocol request Message
-    Public Function ReadHolingRegisters(ByVal slaveAddress As Byte, ByVal functionCode As Byte, ByVal startAddress As UShort, ByVal numberOfPoints As UShort) As Byte()
+    Public Function ReadHoldingRegisters(ByVal slaveAddress As Byte, ByVal functionCode As Byte, ByVal startAddress As UShort, ByVal numberOfPoints As UShort) As Byte()
         ' Eight bytes: address, function code, two bytes of start address, two bytes of count,
         ' then the two CRC bytes.
         Dim msg(7) As Byte

@@ -85,7 +85,7 @@ Public Class Programmazione
             Dim values1 As Byte() = Word.ToByteArray(registeValue)
 
 
-            Dim data As Byte() = WriteHolingRegisters(indirizzo, funkz, par1, values1)
+            Dim data As Byte() = WriteHoldingRegisters(indirizzo, funkz, par1, values1)
             serialPort.Write(data, 0, data.Length)
 
             CLOSESTARGATE()
@@ -103,7 +103,7 @@ Public Class Programmazione
             Dim registeValue2 As UShort() = {txt}
             Dim values2 As Byte() = Word.ToByteArray(registeValue2)
 
-            data = WriteHolingRegisters(indirizzo, funkz, par2, values2)
+            data = WriteHoldingRegisters(indirizzo, funkz, par2, values2)
             serialPort.Write(data, 0, data.Length)
 
             CLOSESTARGATE()
@@ -119,7 +119,7 @@ Public Class Programmazione
             Dim registeValue3 As UShort() = {txt}
             Dim values3 As Byte() = Word.ToByteArray(registeValue3)
 
-            data = WriteHolingRegisters(indirizzo, funkz, par3, values3)
+            data = WriteHoldingRegisters(indirizzo, funkz, par3, values3)
             serialPort.Write(data, 0, data.Length)
 
             CLOSESTARGATE()
@@ -135,7 +135,7 @@ Public Class Programmazione
             Dim registeValue4 As UShort() = {txt}
             Dim values4 As Byte() = Word.ToByteArray(registeValue4)
 
-            data = WriteHolingRegisters(indirizzo, funkz, par4, values4)
+            data = WriteHoldingRegisters(indirizzo, funkz, par4, values4)
             serialPort.Write(data, 0, data.Length)
 
             CLOSESTARGATE()
@@ -153,7 +153,7 @@ Public Class Programmazione
             Dim registeValue5 As UShort() = {txt}
             Dim values5 As Byte() = Word.ToByteArray(registeValue5)
 
-            data = WriteHolingRegisters(indirizzo, funkz, par5, values5)
+            data = WriteHoldingRegisters(indirizzo, funkz, par5, values5)
             serialPort.Write(data, 0, data.Length)
 
             CLOSESTARGATE()
@@ -177,7 +177,7 @@ Public Class Programmazione
             Dim registeValue6 As UShort() = {txt}
             Dim values6 As Byte() = Word.ToByteArray(registeValue6)
 
-            data = WriteHolingRegisters(indirizzo, funkz, par6, values6)
+            data = WriteHoldingRegisters(indirizzo, funkz, par6, values6)
             serialPort.Write(data, 0, data.Length)
 
             CLOSESTARGATE()
@@ -194,7 +194,7 @@ Public Class Programmazione
             Dim registeValue7 As UShort() = {txt}
             Dim values7 As Byte() = Word.ToByteArray(registeValue7)
 
-            data = WriteHolingRegisters(indirizzo, funkz, par7, values7)
+            data = WriteHoldingRegisters(indirizzo, funkz, par7, values7)
             serialPort.Write(data, 0, data.Length)
 
             CLOSESTARGATE()
@@ -218,7 +218,7 @@ Public Class Programmazione
             Dim registeValue8 As UShort() = {txt}
             Dim values8 As Byte() = Word.ToByteArray(registeValue8)
 
-            data = WriteHolingRegisters(indirizzo, funkz, par8, values8)
+            data = WriteHoldingRegisters(indirizzo, funkz, par8, values8)
             serialPort.Write(data, 0, data.Length)
 
             CLOSESTARGATE()
@@ -240,7 +240,7 @@ Public Class Programmazione
             Dim registeValue9 As UShort() = {txt}
             Dim values9 As Byte() = Word.ToByteArray(registeValue9)
 
-            data = WriteHolingRegisters(indirizzo, funkz, par9, values9)
+            data = WriteHoldingRegisters(indirizzo, funkz, par9, values9)
             serialPort.Write(data, 0, data.Length)
 
             CLOSESTARGATE()
@@ -267,7 +267,7 @@ Public Class Programmazione
     ''' code, start address (high, low), register count (high, low), byte count, register bytes,
     ''' CRC. One register gives 2 value bytes, a count of 1, a byte count of 2 and an 11-byte frame.
     ''' </summary>
-    Private Function WriteHolingRegisters(ByVal slaveAddress As Byte, ByVal functionCode As Byte, ByVal startAddress As UInt16, ByVal values As Byte()) As Byte()
+    Private Function WriteHoldingRegisters(ByVal slaveAddress As Byte, ByVal functionCode As Byte, ByVal startAddress As UInt16, ByVal values As Byte()) As Byte()
         'NOTA SU INDIRIZZAMENTO MODBUS.pdf
         Dim dimension As UInt16 = values.Length / 2
 
@@ -376,7 +376,7 @@ Public Class Programmazione
         ' words), in one request and one reply.
         Dim dim1 As Integer = 21
 
-        Dim data As Byte() = Form1.ReadHolingRegisters(ind, funk, add, dim1)
+        Dim data As Byte() = Form1.ReadHoldingRegisters(ind, funk, add, dim1)
         Form1.txtSendMsg.Text = Form1.DisplayValue(data)
 
         serialPort.Write(data, 0, data.Length)
@@ -656,7 +656,7 @@ Chiusura:
         Dim registeValue As UShort() = {a3}
         Dim values As Byte() = Word.ToByteArray(registeValue)
 
-        Dim data As Byte() = WriteHolingRegisters(indirizzo, funkz, par1, values)
+        Dim data As Byte() = WriteHoldingRegisters(indirizzo, funkz, par1, values)
         serialPort.Write(data, 0, data.Length)
 
         CLOSESTARGATE()

@@ -125,7 +125,7 @@ Public Class download
                     End If
 
                     Dim data() As Byte = DataType.Word.ToByteArray(Values)
-                    Dim msg() As Byte = WriteHolingRegisters(nodo, command, StartAddress, data)
+                    Dim msg() As Byte = WriteHoldingRegisters(nodo, command, StartAddress, data)
                     serialPort.Write(msg, 0, msg.Length)
 
                     CLOSESTARGATE()
@@ -374,7 +374,7 @@ Public Class download
 
     End Function
 
-    Private Function WriteHolingRegisters(ByVal slaveAddress As Byte, ByVal functionCode As Byte, ByVal startAddress As UShort, ByVal values() As Byte) As Byte()
+    Private Function WriteHoldingRegisters(ByVal slaveAddress As Byte, ByVal functionCode As Byte, ByVal startAddress As UShort, ByVal values() As Byte) As Byte()
 
         Dim numOfReg As UShort = values.Length / 2  'each reg (2 bytes)
         Dim msg(7 + values.Length + 1) As Byte
@@ -478,7 +478,7 @@ Public Class download
         Dim command As Byte = &H3
         Dim StartAddress As UShort = &HBB8
         Dim NumOfReg As Integer = 7
-        Dim msg() As Byte = ClimaPDC.Form1.ReadHolingRegisters(nodo, command, StartAddress, NumOfReg)
+        Dim msg() As Byte = ClimaPDC.Form1.ReadHoldingRegisters(nodo, command, StartAddress, NumOfReg)
 
         ClimaPDC.Form1.txtSendMsg.Text = ClimaPDC.Form1.DisplayValue(msg)
         serialPort.Write(msg, 0, msg.Length)
@@ -662,7 +662,7 @@ Public Class download
                     End If
 
                     Dim data() As Byte = DataType.Word.ToByteArray(Values)
-                    Dim msg() As Byte = WriteHolingRegisters(nodo, command, StartAddress, data)
+                    Dim msg() As Byte = WriteHoldingRegisters(nodo, command, StartAddress, data)
                     serialPort.Write(msg, 0, msg.Length)
 
                     CLOSESTARGATE()

@@ -180,7 +180,7 @@ fine:
     ''' Builds an eight-byte read request with the address and count high byte first; a start of
     ''' 1000 gives the bytes 03 E8.
     ''' </summary>
-    Function ReadHolingRegisters(ByVal slaveAddress As Byte, ByVal functionCode As Byte, ByVal startAddress As UInt16, ByVal numberOfPoints As UInt16) As Byte()
+    Function ReadHoldingRegisters(ByVal slaveAddress As Byte, ByVal functionCode As Byte, ByVal startAddress As UInt16, ByVal numberOfPoints As UInt16) As Byte()
         '#Contains slaveAddress, functionCode, startAddress, numberOfPoints, numberOfBytes, Values, Checksum
         Dim ModBusCommand(7) As Byte
         Dim CRC16(1) As Byte
@@ -200,7 +200,7 @@ fine:
         ModBusCommand(6) = CRC16(0)
         ModBusCommand(7) = CRC16(1)
 
-        ReadHolingRegisters = ModBusCommand
+        ReadHoldingRegisters = ModBusCommand
     End Function
 
     Private Function CRC(ByVal data() As Byte) As Byte()
@@ -358,7 +358,7 @@ fine:
             ' for this one.
             serialPort.DiscardOutBuffer()
             serialPort.DiscardInBuffer()
-            Dim modbusRead As Byte() = Form1.ReadHolingRegisters(id, tipo, iAddress, iLength)
+            Dim modbusRead As Byte() = Form1.ReadHoldingRegisters(id, tipo, iAddress, iLength)
 
 
             Form1.txtSendMsg.Text = DisplayValue(modbusRead)

@@ -38,7 +38,7 @@ Public Class scrittura
 
         buffer = Word.ToByteArray(values)
 
-        output = ReadHolingRegisters(slaveAddress, functionCode, startAddress, buffer)
+        output = WriteHoldingRegisters(slaveAddress, functionCode, startAddress, buffer)
 
         TextBox1.Text = DisplayValue(output)
 
@@ -60,7 +60,7 @@ Public Class scrittura
 
     End Sub
 
-    Private Function ReadHolingRegisters(ByVal slaveAddress As Byte, ByVal functionCode As Byte, ByVal startAddress As UInt16, ByVal values As Byte()) As Byte()
+    Private Function WriteHoldingRegisters(ByVal slaveAddress As Byte, ByVal functionCode As Byte, ByVal startAddress As UInt16, ByVal values As Byte()) As Byte()
         Dim numOfRegisters As UInt16 = values.Length / 2
         ' Header of 7 bytes, then the data, then 2 checksum bytes: one register (2 bytes) gives 11
         ' bytes.

@@ -18,11 +18,11 @@ Public Class ProtocolloTest
     Public Sub FrameDiLettura()
         SuUI(Sub()
                  Dim f = MyProject.Forms.Form1
-                 Assert.Equal("05 03 00 00 00 1F 05 86", Esadecimale(f.ReadHolingRegisters(5, 3, 0, 31)))
-                 Assert.Equal("F7 03 0B B8 00 07 92 9F", Esadecimale(f.ReadHolingRegisters(247, 3, 3000, 7)))
-                 Assert.Equal("05 03 00 00 00 C8 45 D8", Esadecimale(f.ReadHolingRegisters(5, 3, 0, 200)))
+                 Assert.Equal("05 03 00 00 00 1F 05 86", Esadecimale(f.ReadHoldingRegisters(5, 3, 0, 31)))
+                 Assert.Equal("F7 03 0B B8 00 07 92 9F", Esadecimale(f.ReadHoldingRegisters(247, 3, 3000, 7)))
+                 Assert.Equal("05 03 00 00 00 C8 45 D8", Esadecimale(f.ReadHoldingRegisters(5, 3, 0, 200)))
                  Dim cr = MyProject.Forms.Cronologia
-                 Dim leggi = cr.GetType().GetMethod("ReadHolingRegisters", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                 Dim leggi = cr.GetType().GetMethod("ReadHoldingRegisters", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                  Assert.Equal("05 03 23 28 00 1F 8E 0A", Esadecimale(leggi.Invoke(cr, {CByte(5), CByte(3), CUShort(9001), CUShort(31)})))
              End Sub)
     End Sub
@@ -33,7 +33,7 @@ Public Class ProtocolloTest
     Public Sub FrameDiScrittura()
         SuUI(Sub()
                  For Each f As Form In {MyProject.Forms.download, MyProject.Forms.Form1, MyProject.Forms.Programmazione, MyProject.Forms.ComManuali}
-                     Dim scrivi = f.GetType().GetMethod("WriteHolingRegisters", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                     Dim scrivi = f.GetType().GetMethod("WriteHoldingRegisters", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                      Dim frame = scrivi.Invoke(f, {CByte(247), CByte(16), CUShort(1009), New Byte() {&HFF, &HF6}})
                      Assert.Equal(f.Name & ": F7 10 03 F1 00 01 02 FF F6 6E 63", f.Name & ": " & Esadecimale(frame))
                  Next

@@ -369,7 +369,7 @@ Namespace DevComponents.DotNetBar
 
 End Namespace
 
-' Form1.5.vb imports these two namespaces; each holds one type so that the imports resolve.
+' Form1.Monitoraggio.vb imports these two namespaces; each holds one type so that the imports resolve.
 Namespace DevComponents.DotNetBar.SuperGrid
     Public NotInheritable Class SuperGridNamespace
         Private Sub New()

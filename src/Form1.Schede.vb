@@ -73,7 +73,7 @@ Partial Public Class Form1
             ListaValori = {valoreda}
             'imposto
             Dim valarr() As Byte = ClimaPDC.DataType.Word.ToByteArray(ListaValori)
-            Dim res As Byte() = WriteHolingRegisters(indirizzo, funzione, offset, valarr)
+            Dim res As Byte() = WriteHoldingRegisters(indirizzo, funzione, offset, valarr)
             serialPort.Write(res, 0, res.Length)
             CLOSESTARGATE()
             Carica_Tab_CTRL()
@@ -85,7 +85,7 @@ Partial Public Class Form1
             ListaValori = {valoreda}
             'imposto
             Dim valarr() As Byte = ClimaPDC.DataType.Word.ToByteArray(ListaValori)
-            Dim res As Byte() = WriteHolingRegisters(indirizzo, funzione, offset, valarr)
+            Dim res As Byte() = WriteHoldingRegisters(indirizzo, funzione, offset, valarr)
             serialPort.Write(res, 0, res.Length)
             CLOSESTARGATE()
         End If

@@ -38,7 +38,7 @@ Partial Public Class Form1
         ' &H3E8 is register address 1000.
         dato = &H3E8
         lenght = 21
-        msg = ReadHolingRegisters(slave, comando, dato, lenght)
+        msg = ReadHoldingRegisters(slave, comando, dato, lenght)
         serialPort.Write(msg, 0, msg.Length)
 
         ' At 19200 baud with 8N1 framing, a byte takes 10 bits, so about 1920 bytes arrive per
@@ -189,7 +189,7 @@ Partial Public Class Form1
         dato = &HBB8
         OPENSTARGATE()
         If Not serialPort.IsOpen Then Exit Sub
-        msg = ReadHolingRegisters(slave, comando, dato, lenght)
+        msg = ReadHoldingRegisters(slave, comando, dato, lenght)
 
         ' Shows the request bytes as sent.
         txtSendMsg.Text = DisplayValue(msg)

@@ -55,7 +55,7 @@ Partial Public Class Form1
             ' 9000 gives nreg 9007, and the next pass starts at 9008.
             nreg = indirizzo_mancante + (Math.Round(nreg / 2, 0) - 1)
             ' Requests nregistri - 1 = 15 holding registers from the computed start address.
-            Dim temp As Byte() = ReadHolingRegisters(indirizzo_slave, codfunz, indirizzo_mancante, nregistri - 1)  'LEGGI I DATI
+            Dim temp As Byte() = ReadHoldingRegisters(indirizzo_slave, codfunz, indirizzo_mancante, nregistri - 1)  'LEGGI I DATI
             txtSendMsg.Text = DisplayValue(temp)
             serialPort.Write(temp, 0, temp.Length)
             ' Waits for the controller's reply to arrive before BytesToRead is checked.

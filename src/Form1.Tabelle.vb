@@ -106,7 +106,7 @@ Partial Public Class Form1
 
         amount = 31
 
-        byteFrame = ReadHolingRegisters(slaveAddress, fnctionCode, startAddress, amount)
+        byteFrame = ReadHoldingRegisters(slaveAddress, fnctionCode, startAddress, amount)
 
         txtSendMsg.Text = DisplayValue(byteFrame)
         serialPort.Write(byteFrame, 0, byteFrame.Length)
@@ -385,7 +385,7 @@ Chiusura:
 
 
         lungh = 21
-        byteFrame = ReadHolingRegisters(slaveAddress, fnctionCode, startAddress, lungh)
+        byteFrame = ReadHoldingRegisters(slaveAddress, fnctionCode, startAddress, lungh)
 
         txtSendMsg.Text = DisplayValue(byteFrame)
         serialPort.Write(byteFrame, 0, byteFrame.Length)
@@ -523,7 +523,7 @@ Chiusura:
 
         amount = 7
 
-        byteFrame = ReadHolingRegisters(slaveAddress, fnctionCode, startAddress, amount)
+        byteFrame = ReadHoldingRegisters(slaveAddress, fnctionCode, startAddress, amount)
 
         txtSendMsg.Text = DisplayValue(byteFrame)
         serialPort.Write(byteFrame, 0, byteFrame.Length)
@@ -590,7 +590,7 @@ Chiusura:
     ''' <summary>
     ''' Builds a Modbus function 0x10 frame; values holds two bytes per register, high byte first.
     ''' </summary>
-    Private Function WriteHolingRegisters(slaveAddress As Byte, functionCode As Byte, startAddress As UInt16, values As Byte()) As Byte()
+    Private Function WriteHoldingRegisters(slaveAddress As Byte, functionCode As Byte, startAddress As UInt16, values As Byte()) As Byte()
         '        /*
 
         '*to write values[] from address startAddress at slaveAddress 
