@@ -14,7 +14,7 @@ Partial Public Class Form1
         ' refresh runs on incomplete tables.
         If errore = 1 Then     'SE C'E' STATO ERRORE NEL CARICAMENTO PARAMETRI ESCE DALLA MAIN
             Timer1.Enabled = False
-            GoTo 1
+            GoTo Chiusura
         End If
         Carica_Tab_CTRL()
         Carica_Tab_Stato()
@@ -32,11 +32,11 @@ Partial Public Class Form1
         Catch ex As Exception
             MessageBox.Show(Me, ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             ' If the port cannot be opened, the scan and the diagram are both skipped.
-            GoTo 1
+            GoTo Chiusura
         End Try
 
         ' Each pass reads one weekly record and stores its date in vetdata. The scan stops early
-        ' at the first empty record, at label 100.
+        ' at the first empty record, at DataPiuVecchia.
         For i = 0 To 51 'cerca data piu vecchia TUTTE LE SETTIMANE
             Dim indirizzo_slave As Byte = My.Settings.indirizzo
             Dim codfunz As Byte = 3
@@ -55,9 +55,9 @@ Partial Public Class Form1
             ' 9000 gives nreg 9007, and the next pass starts at 9008.
             nreg = indirizzo_mancante + (Math.Round(nreg / 2, 0) - 1)
             ' Requests nregistri - 1 = 15 holding registers from the computed start address.
-            Dim temp As Byte() = ReadHoldingRegisters(indirizzo_slave, codfunz, indirizzo_mancante, nregistri - 1)  'LEGGI I DATI
-            txtSendMsg.Text = DisplayValue(temp)
-            serialPort.Write(temp, 0, temp.Length)
+            Dim byteFrame As Byte() = ReadHoldingRegisters(indirizzo_slave, codfunz, indirizzo_mancante, nregistri - 1)  'LEGGI I DATI
+            txtSendMsg.Text = DisplayValue(byteFrame)
+            serialPort.Write(byteFrame, 0, byteFrame.Length)
             ' Waits for the controller's reply to arrive before BytesToRead is checked.
             Threading.Thread.Sleep(100)
             ' A reply of 5 bytes or fewer is too short to carry register data. In that case
@@ -83,15 +83,14 @@ Partial Public Class Form1
                 dataini = ""
                 dataoper = ""
                 datarif = ""
-                For Each result1 In valingresso
-                    Dim temp1 As String = String.Format("{0}/", result1)
-                    txtResult.Text += temp1
+                For Each word In valingresso
+                    txtResult.Text += String.Format("{0}/", word)
                     ' Only even-indexed words are decoded. Word 0 holds the day and month, and
                     ' word 2 holds the year.
                     If b Mod 2 = 0 Then
-                        Dim temp2 As String = String.Format("{0}" + vbNewLine, result1)
+                        Dim temp2 As String = String.Format("{0}" + vbNewLine, word)
                         Select Case b
-                            Case "0"
+                            Case 0
                                 biz = bitizzo(temp2)
                                 ' The rightmost 8 binary digits go after the slash in dataini, so
                                 ' they end up as the MM part of the parsed date.
@@ -100,8 +99,6 @@ Partial Public Class Form1
                                 ' needs two digits.
                                 If Len(daysx) = 1 Then
                                     daysx = "0" + daysx
-                                Else
-                                    daysx = daysx
                                 End If
 
                                 ' The 8 digits ending 9 places from the right go before the slash,
@@ -109,8 +106,6 @@ Partial Public Class Form1
                                 bizsx = BinToInt(Strings.Left(Strings.Right(biz, 17), 8))
                                 If Len(bizsx) = 1 Then
                                     bizsx = "0" + bizsx
-                                Else
-                                    bizsx = bizsx
                                 End If
                                 dataini = bizsx + "/" + daysx
 
@@ -119,12 +114,12 @@ Partial Public Class Form1
                                 If dataini = "00/00" Then
 
                                     ReDim Preserve vetdata(i)
-                                    GoTo 100
+                                    GoTo DataPiuVecchia
 
                                 End If
 
-                            Case "2"
-                                dataoper = result1
+                            Case 2
+                                dataoper = word
 
                         End Select
                         ' Rebuilt after every even word. Once word 2 has been read, it holds the
@@ -139,13 +134,14 @@ Partial Public Class Form1
                 vetdata(i) = DateTime.ParseExact(datarif, "dd/MM/yyyy", Globalization.DateTimeFormatInfo.InvariantInfo)
 
             Else
-                GoTo 1
+                GoTo Chiusura
             End If
             ' Clears leftover bytes so they are not counted in the next pass's BytesToRead check.
             serialPort.DiscardInBuffer()
             serialPort.DiscardOutBuffer()
         Next
-100:    Dim datap As Date
+DataPiuVecchia:
+        Dim datap As Date
         ' Starting from today means any earlier record replaces it. If no record is older, datap
         ' stays at today.
         datap = Today
@@ -375,7 +371,8 @@ Partial Public Class Form1
                 End If
             End If
         End If
-1:      serialPort.Close()
+Chiusura:
+        serialPort.Close()
     End Sub
 
 End Class

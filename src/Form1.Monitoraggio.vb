@@ -32,25 +32,25 @@ Partial Public Class Form1
         ' cleared alarm never stays red.
         If LabelX12.Text = "Allarm" Then
             If LabelX12.BackColor = Color.Red Then
-                LabelX12.BackColor = Color.FromArgb(CType(CType(15, Byte), Integer), CType(CType(133, Byte), Integer), CType(CType(121, Byte), Integer))
+                LabelX12.BackColor = Color.FromArgb(15, 133, 121)
             Else
                 LabelX12.BackColor = Color.Red
             End If
         Else
-            LabelX12.BackColor = Color.FromArgb(CType(CType(15, Byte), Integer), CType(CType(133, Byte), Integer), CType(CType(121, Byte), Integer))
+            LabelX12.BackColor = Color.FromArgb(15, 133, 121)
 
         End If
         ' This label toggles from its own current color. Two alarms that start on different ticks
         ' therefore blink out of phase.
         If LabelX13.Text = "Allarm" Then
             If LabelX13.BackColor = Color.Red Then
-                LabelX13.BackColor = Color.FromArgb(CType(CType(15, Byte), Integer), CType(CType(133, Byte), Integer), CType(CType(121, Byte), Integer))
+                LabelX13.BackColor = Color.FromArgb(15, 133, 121)
 
             Else
                 LabelX13.BackColor = Color.Red
             End If
         Else
-            LabelX13.BackColor = Color.FromArgb(CType(CType(15, Byte), Integer), CType(CType(133, Byte), Integer), CType(CType(121, Byte), Integer))
+            LabelX13.BackColor = Color.FromArgb(15, 133, 121)
 
         End If
         ' Row 6 picks the layout: 0 hides four labels and moves the rest, and 1 shows them at

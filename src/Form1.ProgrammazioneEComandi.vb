@@ -30,15 +30,15 @@ Partial Public Class Form1
         Dim slave As Byte
         Dim comando As Byte
         Dim dato As UInt16
-        Dim lenght As Integer
+        Dim length As Integer
         Dim msg() As Byte
 
         slave = My.Settings.indirizzo
         comando = &H3
         ' &H3E8 is register address 1000.
         dato = &H3E8
-        lenght = 21
-        msg = ReadHoldingRegisters(slave, comando, dato, lenght)
+        length = 21
+        msg = ReadHoldingRegisters(slave, comando, dato, length)
         serialPort.Write(msg, 0, msg.Length)
 
         ' At 19200 baud with 8N1 framing, a byte takes 10 bits, so about 1920 bytes arrive per
@@ -56,7 +56,7 @@ Partial Public Class Form1
             ' read-holding-registers reply.
             Array.Copy(responseData, 3, data, 0, data.Length)
 
-            Dim float() As UInt16 = DataType.Word.ToArray(data)
+            Dim words() As UInt16 = DataType.Word.ToArray(data)
             Dim txt As String
             Dim i As Integer
             Dim ore As String
@@ -64,12 +64,12 @@ Partial Public Class Form1
             Dim ricevuto As String
             Dim s As Integer
 
-            For Each p As UInt16 In float
+            For Each p As UInt16 In words
 
                 ricevuto = String.Format("{0}", p)
 
                 ' Only even word positions are mapped to controls; odd positions are skipped.
-                If i = "0" Then
+                If i = 0 Then
                     txt = bitizzo(ricevuto)
                     ' The rightmost 8 characters give the minutes; the 8 characters before them,
                     ' after skipping one more, give the hours.
@@ -88,20 +88,20 @@ Partial Public Class Form1
                     End If
                     Programmazione.TextBox22.Text = ore & ":" & minuti
 
-                ElseIf i = "2" Then
+                ElseIf i = 2 Then
                     Programmazione.ComboBox1.SelectedValue = CInt(p)
 
-                ElseIf i = "4" Then
+                ElseIf i = 4 Then
                     Programmazione.TextBox2.Text = ricevuto
 
-                ElseIf i = "6" Then
+                ElseIf i = 6 Then
                     Programmazione.ComboBox2.Text = ricevuto
 
-                ElseIf i = "8" Then
+                ElseIf i = 8 Then
                     Programmazione.TextBox3.Text = ricevuto
 
 
-                ElseIf i = "10" Then
+                ElseIf i = 10 Then
                     ' Words of 60000 and above are read as negative two's-complement values, so
                     ' 65535 shows as -1 and 65526 as -10; values from 32768 to 59999 stay
                     ' positive.
@@ -114,7 +114,7 @@ Partial Public Class Form1
 
                     Programmazione.TextBox11.Text = ricevuto
 
-                ElseIf i = "12" Then
+                ElseIf i = 12 Then
 
                     ' Value 0 turns the switch off and disables both text boxes, and 1 turns it on
                     ' and enables them; any other value leaves them unchanged.
@@ -130,7 +130,7 @@ Partial Public Class Form1
 
 
                     End If
-                ElseIf i = "14" Then
+                ElseIf i = 14 Then
                     If p < 60000 Then
                         ricevuto = CStr(p)
                     Else
@@ -140,11 +140,11 @@ Partial Public Class Form1
 
                     Programmazione.TextBox7.Text = ricevuto
 
-                ElseIf i = "16" Then
+                ElseIf i = 16 Then
                     Programmazione.TextBox6.Text = ricevuto
 
 
-                ElseIf i = "18" Then
+                ElseIf i = 18 Then
 
                     If p < 60000 Then
                         ricevuto = CStr(p)
@@ -154,7 +154,7 @@ Partial Public Class Form1
                     End If
 
                     Programmazione.TextBox1.Text = ricevuto
-                ElseIf i = "20" Then
+                ElseIf i = 20 Then
                     Programmazione.TextBox8.Text = ricevuto
 
                 End If
@@ -177,19 +177,19 @@ Partial Public Class Form1
         Dim slave As Byte
         Dim comando As Byte
         Dim dato As UInt16
-        Dim lenght As Integer
+        Dim length As Integer
         Dim msg() As Byte
         Dim str As String
 
 
         slave = My.Settings.indirizzo
-        lenght = 8
+        length = 8
         comando = &H3
         ' &HBB8 is register address 3000.
         dato = &HBB8
         OPENSTARGATE()
         If Not serialPort.IsOpen Then Exit Sub
-        msg = ReadHoldingRegisters(slave, comando, dato, lenght)
+        msg = ReadHoldingRegisters(slave, comando, dato, length)
 
         ' Shows the request bytes as sent.
         txtSendMsg.Text = DisplayValue(msg)
@@ -206,11 +206,10 @@ Partial Public Class Form1
             Dim data(responseData.Length - 5) As Byte
             Array.Copy(responseData, 3, data, 0, data.Length)
 
-            Dim float() As UInt16 = DataType.Word.ToArray(data)
+            Dim words() As UInt16 = DataType.Word.ToArray(data)
             Dim i As Integer
-            Dim j As Integer
 
-            For Each p As UInt16 In float
+            For Each p As UInt16 In words
 
                 str = String.Format("{0}" + ControlChars.NewLine, p)
                 ' Word 0 equal to 1 moves the marker to 2; any other value moves it to 1.

@@ -61,16 +61,13 @@ Partial Public Class Form1
         Dim indirizzo As Byte = My.Settings.indirizzo
         Dim funzione As Byte = &H10
         Dim offset As UInt16
-        Dim data As UInt16
         ' Function &H10 is Modbus "write multiple registers". A status row 10 reading
         ' "REGOLAZIONE" writes 1 to register 3002. Otherwise, a remote row 2 equal to 1 writes 0.
         If DataGridViewX2.Rows(10).Cells(2).Value = "REGOLAZIONE" Then
             OPENSTARGATE()
-            ' The string converts to the UInt16 value 3002.
-            offset = "3002"
+            offset = 3002
             Dim ListaValori() As UInt16
-            Dim valoreda As String = 1
-            ListaValori = {valoreda}
+            ListaValori = {1}
             'imposto
             Dim valarr() As Byte = ClimaPDC.DataType.Word.ToByteArray(ListaValori)
             Dim res As Byte() = WriteHoldingRegisters(indirizzo, funzione, offset, valarr)
@@ -79,10 +76,9 @@ Partial Public Class Form1
             Carica_Tab_CTRL()
         ElseIf DataGridViewX4.Rows(2).Cells(2).Value = 1 Then
             OPENSTARGATE()
-            offset = "3002"
+            offset = 3002
             Dim ListaValori() As UInt16
-            Dim valoreda As String = 0
-            ListaValori = {valoreda}
+            ListaValori = {0}
             'imposto
             Dim valarr() As Byte = ClimaPDC.DataType.Word.ToByteArray(ListaValori)
             Dim res As Byte() = WriteHoldingRegisters(indirizzo, funzione, offset, valarr)
@@ -241,8 +237,7 @@ Partial Public Class Form1
     Private Sub MetroTabItem9_Click(sender As System.Object, e As System.EventArgs) Handles MetroTabItem9.Click
         Me.Hide()
         Dim filename As String = System.IO.Path.GetDirectoryName(Application.ExecutablePath)
-        Dim pathx As String = "ImpModBusMix.txt"
-        filename = filename & "\" & pathx
+        filename = filename & "\ImpModBusMix.txt"
         Impianti.Show()
         If impostazioni.ComboBox1.Text <> "" Then
             Impianti.TextBox1.Text = impostazioni.TextBoxX2.Text

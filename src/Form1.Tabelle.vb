@@ -16,7 +16,6 @@ Partial Public Class Form1
 
 
 
-        Dim nrighe As Int32 = 0
 
 
         For i = 0 To 10
@@ -25,8 +24,7 @@ Partial Public Class Form1
             DataGridViewX1.Rows.Add(row)
 
 
-            DataGridViewX1.Rows(nrighe).Cells(0).Value = 1000 + i
-            nrighe += 1
+            DataGridViewX1.Rows(i).Cells(0).Value = 1000 + i
 
 
         Next
@@ -54,14 +52,12 @@ Partial Public Class Form1
 
 
         DataGridViewX4.Rows.Clear()
-        Dim nrighe As Int32 = 0
 
         For i = 0 To 3
 
             Dim row As New DataGridViewRow()
             DataGridViewX4.Rows.Add(row)
-            DataGridViewX4.Rows(nrighe).Cells(0).Value = 3000 + i
-            nrighe += 1
+            DataGridViewX4.Rows(i).Cells(0).Value = 3000 + i
 
 
         Next
@@ -77,7 +73,7 @@ Partial Public Class Form1
     Private Sub Carica_Tab_Stato()
 
         Dim slaveAddress As Byte
-        Dim fnctionCode As Byte
+        Dim functionCode As Byte
         Dim startAddress As UInt16
         Dim amount As UInt16
         Dim byteFrame As Byte()
@@ -101,12 +97,12 @@ Partial Public Class Form1
         ' Function code 3 reads holding registers; 31 words from address 0 (values at the even
         ' words) fill the 16 rows of the status table.
         slaveAddress = CByte(My.Settings.indirizzo)
-        fnctionCode = 3
+        functionCode = 3
         startAddress = 0
 
         amount = 31
 
-        byteFrame = ReadHoldingRegisters(slaveAddress, fnctionCode, startAddress, amount)
+        byteFrame = ReadHoldingRegisters(slaveAddress, functionCode, startAddress, amount)
 
         txtSendMsg.Text = DisplayValue(byteFrame)
         serialPort.Write(byteFrame, 0, byteFrame.Length)
@@ -125,28 +121,28 @@ Partial Public Class Form1
             serialPort.Read(responseData, 0, responseData.Length)
             txtReceiMsg.Text = DisplayValue(responseData)
 
-            Dim _data = New Byte(responseData.Length - 5) {}
+            Dim data = New Byte(responseData.Length - 5) {}
 
             ' Data starts after the 3 header bytes: slave address, function code and byte count.
-            Array.Copy(responseData, 3, _data, 0, _data.Length)
-            Dim [ushorts] As UInt16() = DataType.Word.ToArray(_data)
+            Array.Copy(responseData, 3, data, 0, data.Length)
+            Dim words As UInt16() = DataType.Word.ToArray(data)
 
             txtResult.Text = String.Empty
             Dim cont = 0
             Dim cont1 = 0
 
 
-            For Each [ushort] In [ushorts]
-                txtResult.Text += String.Format("{0}/", [ushort])
+            For Each word In words
+                txtResult.Text += String.Format("{0}/", word)
 
 
                 ' Only even-indexed words are shown, so word 2k goes to row k and cont1 counts the
                 ' rows written.
                 If cont Mod 2 = 0 Then
 
-                    Dim no_effetto As String
+                    Dim valore As String
 
-                    no_effetto = String.Format("{0}" & vbNewLine, [ushort])
+                    valore = String.Format("{0}" & vbNewLine, word)
 
                     If cont1 = 0 Then
 
@@ -168,7 +164,7 @@ Partial Public Class Form1
                         ' LabelX5 gets the previous row 0 value here; when row 10 is reached later
                         ' in the same pass it replaces LabelX5.
                         LabelX5.Text = DataGridViewX2.Rows(cont1).Cells(2).Value
-                        DataGridViewX2.Rows(cont1).Cells(2).Value = ([ushort])
+                        DataGridViewX2.Rows(cont1).Cells(2).Value = (word)
 
 
                     ElseIf cont1 = 11 Then
@@ -176,17 +172,17 @@ Partial Public Class Form1
                         ' reading. Mode 1 shows an alarm for LabelX13, 2 shows it as a
                         ' temperature, and 3 shows an alarm.
                         If DataGridViewX2.Rows(9).Cells(2).Value = 1 Then
-                            DataGridViewX2.Rows(cont1).Cells(2).Value = no_effetto
+                            DataGridViewX2.Rows(cont1).Cells(2).Value = valore
                             LabelX13.Text = "Allarm"
                         ElseIf DataGridViewX2.Rows(9).Cells(2).Value = 2 Then
-                            DataGridViewX2.Rows(cont1).Cells(2).Value = no_effetto
-                            LabelX13.Text = no_effetto & " " & "°"
+                            DataGridViewX2.Rows(cont1).Cells(2).Value = valore
+                            LabelX13.Text = valore & " " & "°"
                         ElseIf DataGridViewX2.Rows(9).Cells(2).Value = 3 Then
-                            DataGridViewX2.Rows(cont1).Cells(2).Value = no_effetto
+                            DataGridViewX2.Rows(cont1).Cells(2).Value = valore
                             LabelX13.Text = "Allarm"
                         Else
-                            DataGridViewX2.Rows(cont1).Cells(2).Value = no_effetto
-                            LabelX13.Text = [ushort] & " " & "°"
+                            DataGridViewX2.Rows(cont1).Cells(2).Value = valore
+                            LabelX13.Text = word & " " & "°"
                         End If
 
                     ElseIf cont1 = 12 Then
@@ -194,126 +190,126 @@ Partial Public Class Form1
                         ' The same row 9 mode, with the alarm roles swapped: 1 shows a temperature
                         ' and 2 or 3 show an alarm.
                         If DataGridViewX2.Rows(9).Cells(2).Value = 1 Then
-                            DataGridViewX2.Rows(cont1).Cells(2).Value = no_effetto
-                            LabelX12.Text = no_effetto & " " & "°"
+                            DataGridViewX2.Rows(cont1).Cells(2).Value = valore
+                            LabelX12.Text = valore & " " & "°"
                         ElseIf DataGridViewX2.Rows(9).Cells(2).Value = 2 Then
-                            DataGridViewX2.Rows(cont1).Cells(2).Value = no_effetto
+                            DataGridViewX2.Rows(cont1).Cells(2).Value = valore
                             LabelX12.Text = "Allarm"
                         ElseIf DataGridViewX2.Rows(9).Cells(2).Value = 3 Then
-                            DataGridViewX2.Rows(cont1).Cells(2).Value = no_effetto
+                            DataGridViewX2.Rows(cont1).Cells(2).Value = valore
                             LabelX12.Text = "Allarm"
                         Else
-                            DataGridViewX2.Rows(cont1).Cells(2).Value = no_effetto
-                            LabelX12.Text = [ushort] & " " & "°"
+                            DataGridViewX2.Rows(cont1).Cells(2).Value = valore
+                            LabelX12.Text = word & " " & "°"
                         End If
 
                         ' Readings above 200 always show an alarm, whatever the row 9 mode.
-                        If [ushort] > 200 Then
+                        If word > 200 Then
                             LabelX12.Text = "Allarm"
 
                         End If
 
                     ElseIf cont1 = 13 Then
                         ' Output code for LabelX23. Codes not listed are shown as the raw value.
-                        If no_effetto = 1 Then
-                            DataGridViewX2.Rows(cont1).Cells(2).Value = no_effetto
+                        If valore = 1 Then
+                            DataGridViewX2.Rows(cont1).Cells(2).Value = valore
                             LabelX23.Text = ("PDC" & vbNewLine & "riscaldamento")
-                        ElseIf no_effetto = 2 Then
-                            DataGridViewX2.Rows(cont1).Cells(2).Value = no_effetto
+                        ElseIf valore = 2 Then
+                            DataGridViewX2.Rows(cont1).Cells(2).Value = valore
                             LabelX23.Text = ("CALD" & vbNewLine & "riscaldamento")
-                        ElseIf no_effetto = 4 Then
-                            DataGridViewX2.Rows(cont1).Cells(2).Value = no_effetto
+                        ElseIf valore = 4 Then
+                            DataGridViewX2.Rows(cont1).Cells(2).Value = valore
                             LabelX23.Text = "CN4-3"
-                        ElseIf no_effetto = 3 Then
-                            DataGridViewX2.Rows(cont1).Cells(2).Value = no_effetto
+                        ElseIf valore = 3 Then
+                            DataGridViewX2.Rows(cont1).Cells(2).Value = valore
                             LabelX23.Text = ("CN4-1 + CN4-2")
-                        ElseIf no_effetto = 5 Then
-                            DataGridViewX2.Rows(cont1).Cells(2).Value = no_effetto
+                        ElseIf valore = 5 Then
+                            DataGridViewX2.Rows(cont1).Cells(2).Value = valore
                             LabelX23.Text = ("PDC" & vbNewLine & "sanitario")
-                        ElseIf no_effetto = 6 Then
-                            DataGridViewX2.Rows(cont1).Cells(2).Value = no_effetto
+                        ElseIf valore = 6 Then
+                            DataGridViewX2.Rows(cont1).Cells(2).Value = valore
                             LabelX23.Text = ("CALD" & vbNewLine & "sanitario")
-                        ElseIf no_effetto = 7 Then
-                            DataGridViewX2.Rows(cont1).Cells(2).Value = no_effetto
+                        ElseIf valore = 7 Then
+                            DataGridViewX2.Rows(cont1).Cells(2).Value = valore
                             LabelX23.Text = ("CN4-1 + CN4-2 + CN4-3")
                         Else
-                            DataGridViewX2.Rows(cont1).Cells(2).Value = no_effetto
-                            LabelX23.Text = no_effetto
+                            DataGridViewX2.Rows(cont1).Cells(2).Value = valore
+                            LabelX23.Text = valore
                         End If
 
                     ElseIf cont1 = 14 Then
                         ' For code 3 only the grid is updated and LabelX9 keeps its previous text.
                         ' For codes 5 and 6 the second assignment wins, so the label shows "ON".
-                        If no_effetto = 1 Then
-                            DataGridViewX2.Rows(cont1).Cells(2).Value = no_effetto
+                        If valore = 1 Then
+                            DataGridViewX2.Rows(cont1).Cells(2).Value = valore
                             LabelX9.Text = "OFF"
-                        ElseIf no_effetto = 2 Then
-                            DataGridViewX2.Rows(cont1).Cells(2).Value = no_effetto
+                        ElseIf valore = 2 Then
+                            DataGridViewX2.Rows(cont1).Cells(2).Value = valore
                             LabelX9.Text = "OFF"
-                        ElseIf no_effetto = 4 Then
-                            DataGridViewX2.Rows(cont1).Cells(2).Value = no_effetto
+                        ElseIf valore = 4 Then
+                            DataGridViewX2.Rows(cont1).Cells(2).Value = valore
                             LabelX9.Text = "ON"
-                        ElseIf no_effetto = 3 Then
-                            DataGridViewX2.Rows(cont1).Cells(2).Value = no_effetto
+                        ElseIf valore = 3 Then
+                            DataGridViewX2.Rows(cont1).Cells(2).Value = valore
 
-                        ElseIf no_effetto = 5 Then
-                            DataGridViewX2.Rows(cont1).Cells(2).Value = no_effetto
+                        ElseIf valore = 5 Then
+                            DataGridViewX2.Rows(cont1).Cells(2).Value = valore
                             LabelX9.Text = ("CN1-1 + CN1-3")
                             LabelX9.Text = "ON"
-                        ElseIf no_effetto = 6 Then
-                            DataGridViewX2.Rows(cont1).Cells(2).Value = no_effetto
+                        ElseIf valore = 6 Then
+                            DataGridViewX2.Rows(cont1).Cells(2).Value = valore
                             LabelX9.Text = ("CN1-2 + CN1-3")
                             LabelX9.Text = "ON"
-                        ElseIf no_effetto = 7 Then
-                            DataGridViewX2.Rows(cont1).Cells(2).Value = no_effetto
+                        ElseIf valore = 7 Then
+                            DataGridViewX2.Rows(cont1).Cells(2).Value = valore
                             LabelX9.Text = ("CN1-1 + CN1-2 + CN1-3")
-                        ElseIf no_effetto = 0 Then
-                            DataGridViewX2.Rows(cont1).Cells(2).Value = no_effetto
+                        ElseIf valore = 0 Then
+                            DataGridViewX2.Rows(cont1).Cells(2).Value = valore
                             LabelX9.Text = "OFF"
 
                         Else
-                            DataGridViewX2.Rows(cont1).Cells(2).Value = no_effetto
-                            LabelX9.Text = no_effetto
+                            DataGridViewX2.Rows(cont1).Cells(2).Value = valore
+                            LabelX9.Text = valore
 
                         End If
                     ElseIf cont1 = 9 Then
-                        If no_effetto = 1 Then
-                            DataGridViewX2.Rows(cont1).Cells(2).Value = no_effetto
-                        ElseIf no_effetto = 2 Then
-                            DataGridViewX2.Rows(cont1).Cells(2).Value = no_effetto
-                        ElseIf no_effetto = 3 Then
-                            DataGridViewX2.Rows(cont1).Cells(2).Value = no_effetto
+                        If valore = 1 Then
+                            DataGridViewX2.Rows(cont1).Cells(2).Value = valore
+                        ElseIf valore = 2 Then
+                            DataGridViewX2.Rows(cont1).Cells(2).Value = valore
+                        ElseIf valore = 3 Then
+                            DataGridViewX2.Rows(cont1).Cells(2).Value = valore
                         Else
-                            DataGridViewX2.Rows(cont1).Cells(2).Value = no_effetto
+                            DataGridViewX2.Rows(cont1).Cells(2).Value = valore
                         End If
                     ElseIf cont1 = 10 Then
 
                         ' Row 10 state codes: 0 INIT, 1 ON, 2 OFF, 3 PRESET. Any other code is
                         ' shown raw.
-                        If no_effetto = 0 Then
+                        If valore = 0 Then
 
                             DataGridViewX2.Rows(cont1).Cells(2).Value = "INIT"
                             LabelX5.Text = "INIT"
-                        ElseIf no_effetto = 1 Then
+                        ElseIf valore = 1 Then
 
                             DataGridViewX2.Rows(cont1).Cells(2).Value = "ON"
                             LabelX5.Text = "ON"
-                        ElseIf no_effetto = 2 Then
+                        ElseIf valore = 2 Then
 
                             DataGridViewX2.Rows(cont1).Cells(2).Value = "OFF"
                             LabelX5.Text = "OFF"
-                        ElseIf no_effetto = 3 Then
+                        ElseIf valore = 3 Then
 
                             DataGridViewX2.Rows(cont1).Cells(2).Value = "PRESET"
                             LabelX5.Text = "PRESET"
                         Else
-                            DataGridViewX2.Rows(cont1).Cells(2).Value = no_effetto
-                            LabelX5.Text = no_effetto
+                            DataGridViewX2.Rows(cont1).Cells(2).Value = valore
+                            LabelX5.Text = valore
                         End If
 
 
                     Else
-                        DataGridViewX2.Rows(cont1).Cells(2).Value = no_effetto
+                        DataGridViewX2.Rows(cont1).Cells(2).Value = valore
                     End If
 
                     cont1 += 1
@@ -363,7 +359,7 @@ Chiusura:
 
 
         Dim slaveAddress As Byte
-        Dim fnctionCode As Byte
+        Dim functionCode As Byte
         Dim startAddress As UInt16
         Dim lungh As Int32
         Dim byteFrame As Byte()
@@ -379,13 +375,13 @@ Chiusura:
         End Try
 
         slaveAddress = CByte(My.Settings.indirizzo)
-        fnctionCode = 3
+        functionCode = 3
         ' Parameter block at 1000 to match the register numbers in Tabella_Parametri.
         startAddress = 1000
 
 
         lungh = 21
-        byteFrame = ReadHoldingRegisters(slaveAddress, fnctionCode, startAddress, lungh)
+        byteFrame = ReadHoldingRegisters(slaveAddress, functionCode, startAddress, lungh)
 
         txtSendMsg.Text = DisplayValue(byteFrame)
         serialPort.Write(byteFrame, 0, byteFrame.Length)
@@ -402,42 +398,42 @@ Chiusura:
             serialPort.Read(responseData, 0, responseData.Length)
             txtReceiMsg.Text = DisplayValue(responseData)
 
-            Dim _data = New Byte(responseData.Length - 5) {}
+            Dim data = New Byte(responseData.Length - 5) {}
 
-            Array.Copy(responseData, 3, _data, 0, _data.Length)
-            Dim [ushorts] As UInt16() = DataType.Word.ToArray(_data)
+            Array.Copy(responseData, 3, data, 0, data.Length)
+            Dim words As UInt16() = DataType.Word.ToArray(data)
 
             txtResult.Text = String.Empty
             Dim cont = 0
             Dim cont1 = 0
 
 
-            For Each [ushort] In [ushorts]
-                txtResult.Text += String.Format("{0}/", [ushort])
+            For Each word In words
+                txtResult.Text += String.Format("{0}/", word)
 
 
                 If cont Mod 2 = 0 Then
 
 
-                    Dim no_effetto As String
-                    no_effetto = String.Format("{0}" & vbNewLine, [ushort])
+                    Dim valore As String
+                    valore = String.Format("{0}" & vbNewLine, word)
 
 
                     If cont1 = 0 Then
 
-                        Dim nuov As String
+                        Dim bits As String
 
                         ' a1 comes from the last 8 characters and a2 from the 8 that end 9 from
                         ' the right, so one character between them is skipped.
-                        nuov = bitizzo(no_effetto)
-                        Dim a1 As String = (BinToInt(Strings.Right(nuov, 8)))
+                        bits = bitizzo(valore)
+                        Dim a1 As String = (BinToInt(Strings.Right(bits, 8)))
 
                         ' Pads a single digit, so 9 and 5 show as "09:05".
                         If Len(a1) = 1 Then
                             a1 = "0" & a1
                         End If
 
-                        Dim a2 As String = (BinToInt(Strings.Left(Strings.Right(nuov, 17), 8)))
+                        Dim a2 As String = (BinToInt(Strings.Left(Strings.Right(bits, 17), 8)))
 
                         If Len(a2) = 1 Then
                             a2 = "0" & a2
@@ -446,18 +442,18 @@ Chiusura:
 
                     ElseIf cont1 = 6 Then
                         ' Row 6 ("P2"): 0 shows OFF, 1 shows ON, and other values are shown raw.
-                        If no_effetto = 0 Then
-                            DataGridViewX1.Rows(cont1).Cells(2).Value = no_effetto
+                        If valore = 0 Then
+                            DataGridViewX1.Rows(cont1).Cells(2).Value = valore
                             LabelX19.Text = "OFF"
-                        ElseIf no_effetto = 1 Then
-                            DataGridViewX1.Rows(cont1).Cells(2).Value = no_effetto
+                        ElseIf valore = 1 Then
+                            DataGridViewX1.Rows(cont1).Cells(2).Value = valore
                             LabelX19.Text = "ON"
                         Else
-                            DataGridViewX1.Rows(cont1).Cells(2).Value = no_effetto
-                            LabelX19.Text = no_effetto
+                            DataGridViewX1.Rows(cont1).Cells(2).Value = valore
+                            LabelX19.Text = valore
                         End If
                     Else
-                        DataGridViewX1.Rows(cont1).Cells(2).Value = no_effetto
+                        DataGridViewX1.Rows(cont1).Cells(2).Value = valore
 
                     End If
                     cont1 += 1
@@ -501,7 +497,7 @@ Chiusura:
     Private Sub Carica_Tab_CTRL()
 
         Dim slaveAddress As Byte
-        Dim fnctionCode As Byte
+        Dim functionCode As Byte
         Dim startAddress As UInt16
         Dim amount As Int32
         Dim byteFrame As Byte()
@@ -517,13 +513,13 @@ Chiusura:
         End Try
 
         slaveAddress = CByte(My.Settings.indirizzo)
-        fnctionCode = 3
+        functionCode = 3
         ' Remote-control block at 3000 to match the register numbers in Tabella_ctrl.
         startAddress = 3000
 
         amount = 7
 
-        byteFrame = ReadHoldingRegisters(slaveAddress, fnctionCode, startAddress, amount)
+        byteFrame = ReadHoldingRegisters(slaveAddress, functionCode, startAddress, amount)
 
         txtSendMsg.Text = DisplayValue(byteFrame)
         serialPort.Write(byteFrame, 0, byteFrame.Length)
@@ -540,28 +536,28 @@ Chiusura:
             serialPort.Read(responseData, 0, responseData.Length)
             txtReceiMsg.Text = DisplayValue(responseData)
 
-            Dim _data = New Byte(responseData.Length - 5) {}
+            Dim data = New Byte(responseData.Length - 5) {}
 
-            Array.Copy(responseData, 3, _data, 0, _data.Length)
-            Dim [ushorts] As UInt16() = DataType.Word.ToArray(_data)
+            Array.Copy(responseData, 3, data, 0, data.Length)
+            Dim words As UInt16() = DataType.Word.ToArray(data)
 
             txtResult.Text = String.Empty
             Dim cont = 0
             Dim cont1 = 0
 
 
-            For Each [ushort] In [ushorts]
-                txtResult.Text += String.Format("{0}/", [ushort])
+            For Each word In words
+                txtResult.Text += String.Format("{0}/", word)
 
 
                 If cont Mod 2 = 0 Then
 
 
-                    Dim no_effetto As String
-                    no_effetto = String.Format("{0}" & vbNewLine, [ushort])
+                    Dim valore As String
+                    valore = String.Format("{0}" & vbNewLine, word)
 
 
-                    DataGridViewX4.Rows(cont1).Cells(2).Value = no_effetto
+                    DataGridViewX4.Rows(cont1).Cells(2).Value = valore
 
                     cont1 += 1
 
@@ -609,7 +605,7 @@ Chiusura:
         '*<check sum CRC low byte><check sum CRC high byte>
 
         '*/
-        Dim numberOfRegisters__1 As UInt16 = CUShort(values.Length / 2)
+        Dim numberOfRegisters As UInt16 = CUShort(values.Length / 2)
 
         ' CByte throws OverflowException when values holds more than 255 bytes.
         Dim byteCount As Byte = CByte(values.Length)
@@ -619,7 +615,7 @@ Chiusura:
         Dim byteFrame As Byte() = New Byte(7 + values.Length + 1) {}
 
 
-        ' <slaveAddress + functionCode + startAddress + numberOfRegisters_1 + byteCount > 7 byte 
+        ' <slaveAddress + functionCode + startAddress + numberOfRegisters + byteCount > 7 byte 
         'store slave address
         byteFrame(0) = slaveAddress
 
@@ -633,10 +629,10 @@ Chiusura:
         byteFrame(3) = CByte(startAddress Mod 256)
 
         'store number of registers hight byte
-        byteFrame(4) = CByte(numberOfRegisters__1 / 256)
+        byteFrame(4) = CByte(numberOfRegisters / 256)
 
         'store number of registers low byte
-        byteFrame(5) = CByte(numberOfRegisters__1 Mod 256)
+        byteFrame(5) = CByte(numberOfRegisters Mod 256)
 
         'store byte count
         byteFrame(6) = byteCount
@@ -665,13 +661,11 @@ Chiusura:
 
         For Each port As String In My.Computer.Ports.SerialPortNames
 
-            Dim feed As String
-            feed = port
 
 
             ' Exact match against the seriale field, not My.Settings.seriale; c becomes 1 only
             ' when that port is present.
-            Select Case feed
+            Select Case port
 
                 Case seriale
                     LabelItem1.Text = "Collegamento OK su " & seriale

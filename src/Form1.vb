@@ -107,17 +107,17 @@ Partial Public Class Form1
         Dim i As Integer
         ' Stops two bytes short of the end so the CRC slots never feed into their own value.
         For i = 0 To data.Length - 3
-            CRCFull = CType(CRCFull Xor CType(data(i), UInt16), UInt16)
+            CRCFull = CRCFull Xor data(i)
 
             Dim j As Integer
             For j = 0 To 8 - 1
                 ' The low bit is saved before the shift because it decides whether the polynomial
                 ' is applied.
                 CRCLSB = ChrW((CRCFull And &H1US))
-                CRCFull = CType(((CRCFull >> 1) And &H7FFFUS), UInt16)
+                CRCFull = (CRCFull >> 1) And &H7FFFUS
 
                 If CRCLSB = ChrW(1) Then
-                    CRCFull = CType((CRCFull Xor &HA001US), UInt16)
+                    CRCFull = CRCFull Xor &HA001US
                 End If
             Next
         Next
@@ -139,7 +139,7 @@ Partial Public Class Form1
         Dim resultstring As String = String.Empty
         Dim value As Byte
         For Each value In values
-            resultstring = resultstring & [String].Format("{0:X2} ", value)
+            resultstring = resultstring & String.Format("{0:X2} ", value)
         Next
         Return resultstring
     End Function
