@@ -184,20 +184,18 @@ Public Class ComManuali
             Array.Copy(response, 3, data, 0, data.Length)
 
             ' @circa converto il dato da byte array a array di word 
-            Dim datareal() As UShort = DataType.Word.ToArray(data)
+            Dim datawords() As UShort = DataType.Word.ToArray(data)
             Form1.txtResult.Text = String.Empty
             Dim word As Integer = 0
             Dim i As Integer = 0
-            Dim Stato As String
-            For Each x As UShort In datareal
+            For Each x As UShort In datawords
                 Form1.txtResult.Text &= String.Format("{0}/", x)
 
                 ' @circa se word è dispari è un tag e quindi se è multiplo di 2 è il dato che ho già visualizzto prima
                 If word Mod 2 = 0 Then
                     ' Only even-indexed words are stored, one per grid row. DataGridViewX4 needs a
                     ' row for each of them, or Rows(i) throws.
-                    Stato = String.Format("{0}" + vbCrLf, x)
-                    Form1.DataGridViewX4.Rows(i).Cells.Item(2).Value = Stato
+                    Form1.DataGridViewX4.Rows(i).Cells.Item(2).Value = String.Format("{0}" + vbCrLf, x)
                     i = i + 1
                 End If
                 word = word + 1
@@ -240,9 +238,8 @@ Public Class ComManuali
 
             OPENSTARGATE()
             If Not serialPort.IsOpen Then Exit Sub
-            ' The string converts as decimal, so this is register 3002, in the same numbering as
-            ' &HBB8 (3000) in the control load.
-            Dim startAddress As UInt16 = "3002"
+            ' Register 3002, in the same numbering as &HBB8 (3000) in the control load.
+            Dim startAddress As UInt16 = 3002
             Dim values As UInt16()
             Dim valore As String = SwitchButton5.Value
             ' Reduces whatever the switch reports to 0 or 1 before it is written as a register
@@ -277,14 +274,14 @@ Public Class ComManuali
                 ' the old 3001.
                 OPENSTARGATE()
                 If Not serialPort.IsOpen Then Exit Sub
-                Dim startAddress As UInt16 = "3000"
+                Dim startAddress As UInt16 = 3000
                 Dim values As UInt16() = New UInt16() {0}
                 Dim data As Byte() = DataType.Word.ToByteArray(values)
                 Dim frame As Byte() = WriteHoldingRegisters(slaveAddress, functionCode, startAddress, data)
                 serialPort.Write(frame, 0, frame.Length)
                 CLOSESTARGATE()
                 OPENSTARGATE()
-                startAddress = "3001"
+                startAddress = 3001
                 values = New UInt16() {1}
                 data = DataType.Word.ToByteArray(values)
                 frame = WriteHoldingRegisters(slaveAddress, functionCode, startAddress, data)
@@ -296,14 +293,14 @@ Public Class ComManuali
                 PictureBox3.Image = My.Resources.COLDNOSEL
                 OPENSTARGATE()
                 If Not serialPort.IsOpen Then Exit Sub
-                Dim startAddress As UInt16 = "3000"
+                Dim startAddress As UInt16 = 3000
                 Dim values As UInt16() = New UInt16() {0}
                 Dim data As Byte() = DataType.Word.ToByteArray(values)
                 Dim frame As Byte() = WriteHoldingRegisters(slaveAddress, functionCode, startAddress, data)
                 serialPort.Write(frame, 0, frame.Length)
                 CLOSESTARGATE()
                 OPENSTARGATE()
-                startAddress = "3001"
+                startAddress = 3001
                 values = New UInt16() {0}
                 data = DataType.Word.ToByteArray(values)
                 frame = WriteHoldingRegisters(slaveAddress, functionCode, startAddress, data)
@@ -315,14 +312,14 @@ Public Class ComManuali
                 PictureBox1.Image = My.Resources.HOTNOSEL
                 OPENSTARGATE()
                 If Not serialPort.IsOpen Then Exit Sub
-                Dim startAddress As UInt16 = "3000"
+                Dim startAddress As UInt16 = 3000
                 Dim values As UInt16() = New UInt16() {1}
                 Dim data As Byte() = DataType.Word.ToByteArray(values)
                 Dim frame As Byte() = WriteHoldingRegisters(slaveAddress, functionCode, startAddress, data)
                 serialPort.Write(frame, 0, frame.Length)
                 CLOSESTARGATE()
                 OPENSTARGATE()
-                startAddress = "3001"
+                startAddress = 3001
                 values = New UInt16() {0}
                 data = DataType.Word.ToByteArray(values)
                 frame = WriteHoldingRegisters(slaveAddress, functionCode, startAddress, data)
@@ -342,7 +339,7 @@ Public Class ComManuali
             OPENSTARGATE()
             If Not serialPort.IsOpen Then Exit Sub
             ' Same one-register write as SwitchButton5, on register 3003.
-            Dim startAddress As UInt16 = "3003"
+            Dim startAddress As UInt16 = 3003
             valore = SwitchButton4.Value
             If Not CBool(valore) Then
                 valore = 0
@@ -404,13 +401,13 @@ Public Class ComManuali
             Array.Copy(response, 3, data, 0, data.Length)
 
             ' @circa converto il dato da byte array a array di word 
-            Dim datareal() As UShort = DataType.Word.ToArray(data)
+            Dim datawords() As UShort = DataType.Word.ToArray(data)
             Form1.txtResult.Text = String.Empty
             Dim word As Integer = 0
             Dim i As Integer = 0
             Dim stato As String
 
-            For Each x As UShort In datareal
+            For Each x As UShort In datawords
 
                 Form1.txtResult.Text &= String.Format("{0}/", x)
 
@@ -644,14 +641,14 @@ Public Class ComManuali
         GaugeControl1.LinearScales("Scale1").Pointers("Marker").Value = 0
         OPENSTARGATE()
         If Not serialPort.IsOpen Then Exit Sub
-        Dim startAddress As UInt16 = "3000"
+        Dim startAddress As UInt16 = 3000
         Dim values As UInt16() = New UInt16() {0}
         Dim data As Byte() = DataType.Word.ToByteArray(values)
         Dim frame As Byte() = WriteHoldingRegisters(slaveAddress, functionCode, startAddress, data)
         serialPort.Write(frame, 0, frame.Length)
         CLOSESTARGATE()
         OPENSTARGATE()
-        startAddress = "3001"
+        startAddress = 3001
         values = New UInt16() {1}
         data = DataType.Word.ToByteArray(values)
         frame = WriteHoldingRegisters(slaveAddress, functionCode, startAddress, data)
@@ -669,14 +666,14 @@ Public Class ComManuali
         GaugeControl1.LinearScales("Scale1").Pointers("Marker").Value = 1
         OPENSTARGATE()
         If Not serialPort.IsOpen Then Exit Sub
-        Dim startAddress As UInt16 = "3000"
+        Dim startAddress As UInt16 = 3000
         Dim values As UInt16() = New UInt16() {0}
         Dim data As Byte() = DataType.Word.ToByteArray(values)
         Dim frame As Byte() = WriteHoldingRegisters(slaveAddress, functionCode, startAddress, data)
         serialPort.Write(frame, 0, frame.Length)
         CLOSESTARGATE()
         OPENSTARGATE()
-        startAddress = "3001"
+        startAddress = 3001
         values = New UInt16() {0}
         data = DataType.Word.ToByteArray(values)
         frame = WriteHoldingRegisters(slaveAddress, functionCode, startAddress, data)
@@ -694,14 +691,14 @@ Public Class ComManuali
         GaugeControl1.LinearScales("Scale1").Pointers("Marker").Value = 2
         OPENSTARGATE()
         If Not serialPort.IsOpen Then Exit Sub
-        Dim startAddress As UInt16 = "3000"
+        Dim startAddress As UInt16 = 3000
         Dim values As UInt16() = New UInt16() {1}
         Dim data As Byte() = DataType.Word.ToByteArray(values)
         Dim frame As Byte() = WriteHoldingRegisters(slaveAddress, functionCode, startAddress, data)
         serialPort.Write(frame, 0, frame.Length)
         CLOSESTARGATE()
         OPENSTARGATE()
-        startAddress = "3001"
+        startAddress = 3001
         values = New UInt16() {0}
         data = DataType.Word.ToByteArray(values)
         frame = WriteHoldingRegisters(slaveAddress, functionCode, startAddress, data)

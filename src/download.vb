@@ -21,7 +21,7 @@ Public Class download
 
         If ButtonX1.Text = "Scarica Parametri" Then
             If TxtBx_Path.Text <> "" Then
-                Dim iteratore As String
+                Dim riga As String
                 Dim filePath As String
                 Dim name_file As String
 
@@ -45,23 +45,23 @@ Public Class download
                 End If
                 Dim myFile As New IO.StreamWriter(filePath, True)
                 For Each DataGridRow As DataGridViewRow In Parametri.StatoDgv.Rows()
-                    iteratore = DataGridRow.Cells(0).Value & " ; " & DataGridRow.Cells(1).Value & ": ; " & DataGridRow.Cells(2).Value
-                    iteratore = Replace(iteratore, vbCrLf, "")
-                    myFile.WriteLine(iteratore)
+                    riga = DataGridRow.Cells(0).Value & " ; " & DataGridRow.Cells(1).Value & ": ; " & DataGridRow.Cells(2).Value
+                    riga = Replace(riga, vbCrLf, "")
+                    myFile.WriteLine(riga)
                 Next
 
                 'inserimento dati non ctrl originario
                 For Each DataGridRow As DataGridViewRow In Parametri.ParametriDgv.Rows()
-                    iteratore = DataGridRow.Cells(0).Value & " ; " & DataGridRow.Cells(1).Value & ": ; " & DataGridRow.Cells(2).Value
-                    iteratore = Replace(iteratore, vbCrLf, "")
-                    myFile.WriteLine(iteratore)
+                    riga = DataGridRow.Cells(0).Value & " ; " & DataGridRow.Cells(1).Value & ": ; " & DataGridRow.Cells(2).Value
+                    riga = Replace(riga, vbCrLf, "")
+                    myFile.WriteLine(riga)
                 Next
 
                 'inserimwneto dati ctrl remoto
                 For Each DataGridRow As DataGridViewRow In Parametri.CtrRemotoDgw.Rows()
-                    iteratore = DataGridRow.Cells(0).Value & " ; " & DataGridRow.Cells(1).Value & ": ; " & DataGridRow.Cells(2).Value
-                    iteratore = Replace(iteratore, vbCrLf, "")
-                    myFile.WriteLine(iteratore)
+                    riga = DataGridRow.Cells(0).Value & " ; " & DataGridRow.Cells(1).Value & ": ; " & DataGridRow.Cells(2).Value
+                    riga = Replace(riga, vbCrLf, "")
+                    myFile.WriteLine(riga)
                 Next
 
                 MsgBox("Creato il file txt nel percorso: " & filePath, MsgBoxStyle.Information, "Comunicazione")
@@ -71,7 +71,6 @@ Public Class download
             End If
         ElseIf ButtonX1.Text = "Importa Parametri" Then
             Dim PathFileParam As String
-            Dim _str3 As String
             PathFileParam = TxtBx_Path.Text
             If Not File.Exists(PathFileParam) Then
                 MsgBox("Scegliere il file ", MsgBoxStyle.Critical, "Errore nell'importazione")
@@ -81,47 +80,45 @@ Public Class download
             Dim records As List(Of String) = New List(Of String)(File.ReadAllLines(PathFileParam))
 
             ' Now ouput the records count
-            Dim _count As Integer = records.Count
-            ProgressBar1.Maximum = _count
+            ProgressBar1.Maximum = records.Count
             ProgressBar1.Value = 0
 
-            For Each _String As String In records
-                Dim _array() As String
-                _array = _String.Split(";")
+            For Each record As String In records
+                Dim campi() As String
+                campi = record.Split(";")
 
-                If _array(0).Trim(""""c) > 17 And _array(0).Trim(""""c) <> "1008 " Then
+                If campi(0).Trim(""""c) > 17 And campi(0).Trim(""""c) <> "1008 " Then
                     OPENSTARGATE()
                     If Not serialPort.IsOpen Then Exit Sub
 
-                    StartAddress = _array(0).Trim(""""c)
-                    If _array(0).Trim(""""c) = "1000 " Then
+                    StartAddress = campi(0).Trim(""""c)
+                    If campi(0).Trim(""""c) = "1000 " Then
                         Dim VariableSET_TIME As String
-                        Dim _num As Integer
-                        Dim _num1 As Integer
-                        Dim _str1 As String
-                        Dim _num2 As Integer
-                        Dim _str2 As String
+                        Dim pos_separatore As Integer
+                        Dim ore As Integer
+                        Dim ore_bin As String
+                        Dim minuti As Integer
+                        Dim minuti_bin As String
                         Dim tot_byte As String
                         Dim tot_int As Integer
 
-                        VariableSET_TIME = _array(2).Trim(""""c)
-                        _num = VariableSET_TIME.IndexOf(":")
-                        _num2 = Microsoft.VisualBasic.Right(VariableSET_TIME, Len(VariableSET_TIME) - (_num + 1))
-                        _str2 = Module1.bitizzo(_num2)
-                        _str2 = Microsoft.VisualBasic.Right(_str2, 8)
+                        VariableSET_TIME = campi(2).Trim(""""c)
+                        pos_separatore = VariableSET_TIME.IndexOf(":")
+                        minuti = Microsoft.VisualBasic.Right(VariableSET_TIME, Len(VariableSET_TIME) - (pos_separatore + 1))
+                        minuti_bin = Module1.bitizzo(minuti)
+                        minuti_bin = Microsoft.VisualBasic.Right(minuti_bin, 8)
 
-                        _num1 = Microsoft.VisualBasic.Left(VariableSET_TIME, _num)
-                        _str1 = Module1.bitizzo(_num1)
-                        _str1 = Microsoft.VisualBasic.Right(_str1, 8)
+                        ore = Microsoft.VisualBasic.Left(VariableSET_TIME, pos_separatore)
+                        ore_bin = Module1.bitizzo(ore)
+                        ore_bin = Microsoft.VisualBasic.Right(ore_bin, 8)
 
-                        tot_byte = _str1 & _str2
+                        tot_byte = ore_bin & minuti_bin
                         tot_int = Module1.BinToInt(tot_byte)
                         ReDim Values(0)
                         Values(0) = tot_int
                     Else
-                        _str3 = _array(2).Trim(""""c)
                         ReDim Values(0)
-                        Values(0) = _str3
+                        Values(0) = campi(2).Trim(""""c)
                     End If
 
                     Dim data() As Byte = DataType.Word.ToByteArray(Values)
@@ -418,7 +415,7 @@ Public Class download
 
                 LSB = ChrW(lCrcWord And 1)
 
-                lCrcWord = (CUShort(lCrcWord >> 1)) And &H7FFF
+                lCrcWord = (lCrcWord >> 1) And &H7FFF
 
                 If Convert.ToInt32(LSB) = 1 Then
 
@@ -427,7 +424,7 @@ Public Class download
             Next
         Next
 
-        HighByte = (CUShort(lCrcWord >> 8) And &HFF)
+        HighByte = (lCrcWord >> 8) And &HFF
         LowByte = lCrcWord And &HFF
 
         retBytes(0) = LowByte
@@ -508,10 +505,8 @@ Public Class download
 
 
                 If count Mod 2 = 0 Then
-                    Dim appoggio As String
 
-                    appoggio = String.Format("{0}" & vbCrLf, val)
-                    ClimaPDC.Form1.DataGridViewX4.Rows(Contatore_row).Cells(2).Value = appoggio
+                    ClimaPDC.Form1.DataGridViewX4.Rows(Contatore_row).Cells(2).Value = String.Format("{0}" & vbCrLf, val)
                     Contatore_row = Contatore_row + 1
                 End If
                 count = count + 1
@@ -524,7 +519,7 @@ Public Class download
 
     Private Sub ButtonX2_Click(sender As Object, e As EventArgs) Handles ButtonX2.Click
 
-        Dim iteratore As String
+        Dim riga As String
         Dim filePath As String
 
         'scrittura su file txt dei parametri CTRL ENABLE
@@ -555,24 +550,24 @@ Public Class download
             'inserimento dati STATO
             Dim myFile As New IO.StreamWriter(filePath, True)
             For Each DataGridRow As DataGridViewRow In Parametri.StatoDgv.Rows()
-                iteratore = DataGridRow.Cells(0).Value & " ; " & DataGridRow.Cells(1).Value & ": ; " & DataGridRow.Cells(2).Value
-                iteratore = Replace(iteratore, vbCrLf, "")
-                myFile.WriteLine(iteratore)
+                riga = DataGridRow.Cells(0).Value & " ; " & DataGridRow.Cells(1).Value & ": ; " & DataGridRow.Cells(2).Value
+                riga = Replace(riga, vbCrLf, "")
+                myFile.WriteLine(riga)
             Next
 
             'inserimento dati non ctrl originario
             For Each DataGridRow As DataGridViewRow In Parametri.ParametriDgv.Rows()
-                iteratore = DataGridRow.Cells(0).Value & " ; " & DataGridRow.Cells(1).Value & ": ; " & DataGridRow.Cells(2).Value
-                iteratore = Replace(iteratore, vbCrLf, "")
-                myFile.WriteLine(iteratore)
+                riga = DataGridRow.Cells(0).Value & " ; " & DataGridRow.Cells(1).Value & ": ; " & DataGridRow.Cells(2).Value
+                riga = Replace(riga, vbCrLf, "")
+                myFile.WriteLine(riga)
             Next
 
             'inserimwneto dati ctrl remoto
             For Each DataGridRow As DataGridViewRow In Parametri.CtrRemotoDgw.Rows()
 
-                iteratore = DataGridRow.Cells(0).Value & " ; " & DataGridRow.Cells(1).Value & ": ; " & DataGridRow.Cells(2).Value
-                iteratore = Replace(iteratore, vbCrLf, "")
-                myFile.WriteLine(iteratore)
+                riga = DataGridRow.Cells(0).Value & " ; " & DataGridRow.Cells(1).Value & ": ; " & DataGridRow.Cells(2).Value
+                riga = Replace(riga, vbCrLf, "")
+                myFile.WriteLine(riga)
             Next
 
 
@@ -600,9 +595,7 @@ Public Class download
         Dim command As Byte = &H10
         Dim StartAddress As UShort
         Dim Values() As UShort
-        Dim _str3 As String
         Dim filePath As String
-        Dim path1 As String
 
         If TxtBx_Path.Text <> "" Then
             filePath = TxtBx_Path.Text & "\provascritto.txt"
@@ -615,50 +608,47 @@ Public Class download
             If Not FtpDownloadFile(filePath, My.Settings.serverftp & Path.GetFileName(filePath), "guest_user", "FTP_PASSWORD_PLACEHOLDER") Then Exit Sub
             MsgBox("finito download")
 
-            path1 = filePath
-            Dim records As List(Of String) = New List(Of String)(File.ReadAllLines(path1))
-            Dim _count As Integer = records.Count
-            ProgressBar1.Maximum = _count
+            Dim records As List(Of String) = New List(Of String)(File.ReadAllLines(filePath))
+            ProgressBar1.Maximum = records.Count
             ProgressBar1.Value = 0
 
 
-            For Each _String As String In records
-                Dim _array() As String
-                _array = _String.Split(";")
+            For Each record As String In records
+                Dim campi() As String
+                campi = record.Split(";")
 
-                If _array(0).Trim(""""c) > 19 And _array(0).Trim(""""c) <> "1008 " Then
+                If campi(0).Trim(""""c) > 19 And campi(0).Trim(""""c) <> "1008 " Then
                     OPENSTARGATE()
                     If Not serialPort.IsOpen Then Exit Sub
 
-                    StartAddress = _array(0).Trim(""""c)
-                    If _array(0).Trim(""""c) = "1000 " Then
+                    StartAddress = campi(0).Trim(""""c)
+                    If campi(0).Trim(""""c) = "1000 " Then
                         Dim VariableSET_TIME As String
-                        Dim _num As Integer
-                        Dim _num1 As Integer
-                        Dim _str1 As String
-                        Dim _num2 As Integer
-                        Dim _str2 As String
+                        Dim pos_separatore As Integer
+                        Dim ore As Integer
+                        Dim ore_bin As String
+                        Dim minuti As Integer
+                        Dim minuti_bin As String
                         Dim tot_byte As String
                         Dim tot_int As Integer
 
-                        VariableSET_TIME = _array(2).Trim(""""c)
-                        _num = VariableSET_TIME.IndexOf(":")
-                        _num2 = Microsoft.VisualBasic.Right(VariableSET_TIME, Len(VariableSET_TIME) - (_num + 1))
-                        _str2 = Module1.bitizzo(_num2)
-                        _str2 = Microsoft.VisualBasic.Right(_str2, 8)
+                        VariableSET_TIME = campi(2).Trim(""""c)
+                        pos_separatore = VariableSET_TIME.IndexOf(":")
+                        minuti = Microsoft.VisualBasic.Right(VariableSET_TIME, Len(VariableSET_TIME) - (pos_separatore + 1))
+                        minuti_bin = Module1.bitizzo(minuti)
+                        minuti_bin = Microsoft.VisualBasic.Right(minuti_bin, 8)
 
-                        _num1 = Microsoft.VisualBasic.Left(VariableSET_TIME, _num)
-                        _str1 = Module1.bitizzo(_num1)
-                        _str1 = Microsoft.VisualBasic.Right(_str1, 8)
+                        ore = Microsoft.VisualBasic.Left(VariableSET_TIME, pos_separatore)
+                        ore_bin = Module1.bitizzo(ore)
+                        ore_bin = Microsoft.VisualBasic.Right(ore_bin, 8)
 
-                        tot_byte = _str1 & _str2
+                        tot_byte = ore_bin & minuti_bin
                         tot_int = Module1.BinToInt(tot_byte)
                         ReDim Values(0)
                         Values(0) = tot_int
                     Else
-                        _str3 = _array(2).Trim(""""c)
                         ReDim Values(0)
-                        Values(0) = _str3
+                        Values(0) = campi(2).Trim(""""c)
                     End If
 
                     Dim data() As Byte = DataType.Word.ToByteArray(Values)
@@ -686,12 +676,12 @@ Public Class download
             ftp.Method = "STOR"
             ftp.Credentials = New NetworkCredential(ftpusername, ftppassword)
 
-            Dim reader As Byte() = File.ReadAllBytes(filetoupload)
-            ftp.ContentLength = reader.Length
+            Dim fileBytes As Byte() = File.ReadAllBytes(filetoupload)
+            ftp.ContentLength = fileBytes.Length
 
 
             Using stream As Stream = ftp.GetRequestStream()
-                stream.Write(reader, 0, reader.Length)
+                stream.Write(fileBytes, 0, fileBytes.Length)
                 stream.Close()
 
 
