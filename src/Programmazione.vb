@@ -75,14 +75,14 @@ Public Class Programmazione
             OPENSTARGATE()
 
 
-            Dim par1 As UShort = "1001" 'Comando valvola deviatrice acqua calda
+            Dim par1 As UShort = 1001 'Comando valvola deviatrice acqua calda
 
             ' Register 1001 receives ComboBox1's bound value, 1 to 7 from the table built in
             ' Programmazione_Load, not the displayed text.
             txt = ComboBox1.SelectedValue
 
-            Dim registeValue As UShort() = {txt}
-            Dim values1 As Byte() = Word.ToByteArray(registeValue)
+            Dim registerValue As UShort() = {txt}
+            Dim values1 As Byte() = Word.ToByteArray(registerValue)
 
 
             Dim data As Byte() = WriteHoldingRegisters(indirizzo, funkz, par1, values1)
@@ -96,12 +96,12 @@ Public Class Programmazione
             OPENSTARGATE()
 
 
-            Dim par2 As UShort = "1002" 'Data
+            Dim par2 As UShort = 1002 'Data
 
             txt = TextBox2.Text
 
-            Dim registeValue2 As UShort() = {txt}
-            Dim values2 As Byte() = Word.ToByteArray(registeValue2)
+            Dim registerValue2 As UShort() = {txt}
+            Dim values2 As Byte() = Word.ToByteArray(registerValue2)
 
             data = WriteHoldingRegisters(indirizzo, funkz, par2, values2)
             serialPort.Write(data, 0, data.Length)
@@ -112,12 +112,12 @@ Public Class Programmazione
 
             OPENSTARGATE()
 
-            Dim par3 As UShort = "1003" 'Mese
+            Dim par3 As UShort = 1003 'Mese
 
             txt = ComboBox2.Text
 
-            Dim registeValue3 As UShort() = {txt}
-            Dim values3 As Byte() = Word.ToByteArray(registeValue3)
+            Dim registerValue3 As UShort() = {txt}
+            Dim values3 As Byte() = Word.ToByteArray(registerValue3)
 
             data = WriteHoldingRegisters(indirizzo, funkz, par3, values3)
             serialPort.Write(data, 0, data.Length)
@@ -128,12 +128,12 @@ Public Class Programmazione
 
             OPENSTARGATE()
 
-            Dim par4 As UShort = "1004" 'Anno
+            Dim par4 As UShort = 1004 'Anno
 
             txt = TextBox3.Text
 
-            Dim registeValue4 As UShort() = {txt}
-            Dim values4 As Byte() = Word.ToByteArray(registeValue4)
+            Dim registerValue4 As UShort() = {txt}
+            Dim values4 As Byte() = Word.ToByteArray(registerValue4)
 
             data = WriteHoldingRegisters(indirizzo, funkz, par4, values4)
             serialPort.Write(data, 0, data.Length)
@@ -146,12 +146,12 @@ Public Class Programmazione
             OPENSTARGATE()
 
 
-            Dim par5 As UShort = "1005" 'Isteresi temperatura commutazione
+            Dim par5 As UShort = 1005 'Isteresi temperatura commutazione
 
             txt = TextBox11.Text
 
-            Dim registeValue5 As UShort() = {txt}
-            Dim values5 As Byte() = Word.ToByteArray(registeValue5)
+            Dim registerValue5 As UShort() = {txt}
+            Dim values5 As Byte() = Word.ToByteArray(registerValue5)
 
             data = WriteHoldingRegisters(indirizzo, funkz, par5, values5)
             serialPort.Write(data, 0, data.Length)
@@ -163,7 +163,7 @@ Public Class Programmazione
 
             OPENSTARGATE()
 
-            Dim par6 As UShort = "1006" 'Attivazione controllo bollitore ACS
+            Dim par6 As UShort = 1006 'Attivazione controllo bollitore ACS
 
             ' SwitchButton4 has ValueFalse "0" and ValueTrue "1", so the register gets 0 or 1.
             txt = SwitchButton4.Value
@@ -174,8 +174,8 @@ Public Class Programmazione
             End If
 
 
-            Dim registeValue6 As UShort() = {txt}
-            Dim values6 As Byte() = Word.ToByteArray(registeValue6)
+            Dim registerValue6 As UShort() = {txt}
+            Dim values6 As Byte() = Word.ToByteArray(registerValue6)
 
             data = WriteHoldingRegisters(indirizzo, funkz, par6, values6)
             serialPort.Write(data, 0, data.Length)
@@ -187,12 +187,12 @@ Public Class Programmazione
 
             OPENSTARGATE()
 
-            Dim par7 As UShort = "1007" 'Isteresi temp. termostato bollitore ACS
+            Dim par7 As UShort = 1007 'Isteresi temp. termostato bollitore ACS
 
             txt = TextBox7.Text
 
-            Dim registeValue7 As UShort() = {txt}
-            Dim values7 As Byte() = Word.ToByteArray(registeValue7)
+            Dim registerValue7 As UShort() = {txt}
+            Dim values7 As Byte() = Word.ToByteArray(registerValue7)
 
             data = WriteHoldingRegisters(indirizzo, funkz, par7, values7)
             serialPort.Write(data, 0, data.Length)
@@ -206,7 +206,7 @@ Public Class Programmazione
 
 
             ' Register 1008 is not written; 1007 is followed by 1009.
-            Dim par8 As UShort = "1009" 'Setpoint commutazione
+            Dim par8 As UShort = 1009 'Setpoint commutazione
 
             txt = TextBox1.Text
             ' A negative setpoint is stored as its 16-bit two's complement: -5 becomes 65531. The
@@ -215,8 +215,8 @@ Public Class Programmazione
                 txt = 65536 + txt
             End If
 
-            Dim registeValue8 As UShort() = {txt}
-            Dim values8 As Byte() = Word.ToByteArray(registeValue8)
+            Dim registerValue8 As UShort() = {txt}
+            Dim values8 As Byte() = Word.ToByteArray(registerValue8)
 
             data = WriteHoldingRegisters(indirizzo, funkz, par8, values8)
             serialPort.Write(data, 0, data.Length)
@@ -228,7 +228,7 @@ Public Class Programmazione
 
             OPENSTARGATE()
 
-            Dim par9 As UShort = "1010" 'Setpoint bollitore acs
+            Dim par9 As UShort = 1010 'Setpoint bollitore acs
 
             txt = TextBox8.Text
             ' Same encoding as the switching setpoint. Any negative value down to -5536 stays at or
@@ -237,8 +237,8 @@ Public Class Programmazione
                 txt = 65536 + txt
             End If
 
-            Dim registeValue9 As UShort() = {txt}
-            Dim values9 As Byte() = Word.ToByteArray(registeValue9)
+            Dim registerValue9 As UShort() = {txt}
+            Dim values9 As Byte() = Word.ToByteArray(registerValue9)
 
             data = WriteHoldingRegisters(indirizzo, funkz, par9, values9)
             serialPort.Write(data, 0, data.Length)
@@ -320,8 +320,7 @@ Public Class Programmazione
         Next
         CRCHigh = (CRCFull >> 8 And &HFF)
         CRCLow = (CRCFull And &HFF)
-        Dim byteArray() As Byte = {CRCLow, CRCHigh}
-        Return byteArray
+        Return {CRCLow, CRCHigh}
     End Function
     Protected Overrides ReadOnly Property CreateParams() As CreateParams
         Get
@@ -527,8 +526,7 @@ Public Class Programmazione
                         If v < 60000 Then
                             Form1.DataGridViewX1.Rows(k).Cells(2).Value = v
                         Else
-                            Dim r As Integer = 65536 - v
-                            Form1.DataGridViewX1.Rows(k).Cells(2).Value = -(r)
+                            Form1.DataGridViewX1.Rows(k).Cells(2).Value = -(65536 - v)
                         End If
 
                     End If
@@ -593,9 +591,7 @@ Chiusura:
         ' 2, "3".
         ComboBox2.SelectedIndex = Mese - 1
 
-        ' Anno briefly holds the day of the month here, for the "Giorno del mese" field.
-        Anno = Now.Day()
-        TextBox2.Text = Anno
+        TextBox2.Text = Now.Day()
 
         Anno = Year(Now)
         TextBox3.Text = Anno
@@ -604,14 +600,10 @@ Chiusura:
         ' colon.
         If Len(Ora) = 1 Then
             Ora = "0" + Ora
-        Else
-            Ora = Ora
         End If
 
         If Len(Minuti) = 1 Then
             Minuti = "0" + Minuti
-        Else
-            Minuti = Minuti
         End If
 
         TextBox22.Text = Ora + ":" + Minuti
@@ -620,41 +612,39 @@ Chiusura:
     Private Sub ButtonX2_Click(sender As Object, e As EventArgs) Handles ButtonX2.Click
         Dim indirizzo As Byte = My.Settings.indirizzo
         Dim funkz As Byte = 16
-        Dim x As Integer
-        Dim x1 As Integer
+        Dim ore As Integer
+        Dim minuti As Integer
         Dim indx As Integer
-        Dim cifra1 As String
-        Dim a1 As String
-        Dim a2 As String
-        Dim a3 As Integer
+        Dim bitOre As String
+        Dim bitMinuti As String
+        Dim valore As Integer
 
         OPENSTARGATE()
         If Not serialPort.IsOpen Then Exit Sub
 
         ' Register 1000 holds hours and minutes together. The hour part goes first and the minutes
         ' second in the string passed to BinToInt.
-        Dim par1 As UShort = "1000"
+        Dim par1 As UShort = 1000
 
         ' TextBox22 must hold "H:MM" or "HH:MM". Without a colon, IndexOf returns -1 and Left
         ' receives a negative length.
         indx = TextBox22.Text.IndexOf(":")
-        x1 = Microsoft.VisualBasic.Right(TextBox22.Text, Len(TextBox22.Text) - (indx + 1))
-        a1 = bitizzo(x1)
-        a1 = Microsoft.VisualBasic.Right(a1, 8)
+        minuti = Microsoft.VisualBasic.Right(TextBox22.Text, Len(TextBox22.Text) - (indx + 1))
+        bitMinuti = bitizzo(minuti)
+        bitMinuti = Microsoft.VisualBasic.Right(bitMinuti, 8)
 
 
-        x = Microsoft.VisualBasic.Left(TextBox22.Text, indx)
+        ore = Microsoft.VisualBasic.Left(TextBox22.Text, indx)
 
-        cifra1 = bitizzo(x)
-        cifra1 = Microsoft.VisualBasic.Right(cifra1, 8)
+        bitOre = bitizzo(ore)
+        bitOre = Microsoft.VisualBasic.Right(bitOre, 8)
 
         ' Each part keeps only its last 8 characters, so the joined string is 16 characters long.
-        a2 = cifra1 + a1
-        a3 = BinToInt(a2)
+        valore = BinToInt(bitOre + bitMinuti)
 
 
-        Dim registeValue As UShort() = {a3}
-        Dim values As Byte() = Word.ToByteArray(registeValue)
+        Dim registerValue As UShort() = {valore}
+        Dim values As Byte() = Word.ToByteArray(registerValue)
 
         Dim data As Byte() = WriteHoldingRegisters(indirizzo, funkz, par1, values)
         serialPort.Write(data, 0, data.Length)
@@ -665,7 +655,6 @@ Chiusura:
         Form1.Carica_Tab_Parametri()
 
         MsgBox("Memorizzata la data impostata")
-        Exit Sub
 
     End Sub
     ''' <summary>

@@ -33,8 +33,7 @@ Public Class SceltaOra
         ' becomes "07:05".
         If Len(hh) = 1 Then hh = "0" + hh
         If Len(mm) = 1 Then mm = "0" + mm
-        Dim orario As String = hh + ":" + mm
-        Programmazione.TextBox22.Text = orario
+        Programmazione.TextBox22.Text = hh + ":" + mm
         ' Hide rather than Close keeps this instance and its TextBox22, so the last value is still
         ' there the next time the dialog is shown.
         Me.Hide()
