@@ -37,7 +37,6 @@ Public Class Cronologia
         Dim CRCHigh As Byte = &HF
         Dim CRCLow As Byte = &HFF
         Dim CRCLSB As Char
-        Dim returnCRC(1) As Byte
 
         ' The last two bytes are left out as CRC slots, so any frame passed in must reserve them.
         For i As Integer = 0 To data.Length - 3
@@ -73,7 +72,6 @@ Public Class Cronologia
     Private Sub Tabella_Cronologia()
         DataGridViewX1.Rows.Clear() 'cancella tutte le righe della Datagridview
         Dim rowcount As Integer = 0
-        rowcount = 0
         Do
             Dim objrow As DataGridViewRow = New DataGridViewRow()
             DataGridViewX1.Rows.Add(objrow) 'aggiunge le righe 
@@ -114,8 +112,8 @@ Public Class Cronologia
     Private Sub ButtonX3_Click(sender As System.Object, e As System.EventArgs) Handles ButtonX3.Click
         Dim xlapp As Object = CreateObject("Excel.Application")
         Dim xlwb As Object = xlapp.workbooks.add
-        Dim sendamento As String
-        Dim giornomese As String
+        Dim nomeCiclo As String
+        Dim descrizioneRiga As String
         Dim xlsheet As Object
         Dim j As Integer = 0
         xlsheet = xlwb.sheets(1)
@@ -129,12 +127,12 @@ Public Class Cronologia
         xlsheet.cells(2, 4) = "Ore:Minuti Caldaia"
         Dim contatore As Integer = 1
         For Each row As Object In DataGridViewX1.Rows
-            sendamento = "Ciclo " & j + 1
-            giornomese = row.cells(1).value
+            nomeCiclo = "Ciclo " & j + 1
+            descrizioneRiga = row.cells(1).value
             ' Rows must stay in cycle order. A row still naming the current cycle fills the next
             ' column, and any other row starts a new sheet line. contatore starts at 1 so the
             ' first row of cycle 1 goes through this branch.
-            If giornomese.IndexOf(sendamento) <> -1 Then
+            If descrizioneRiga.IndexOf(nomeCiclo) <> -1 Then
                 Select Case contatore
                     Case 1
                         ' The leading apostrophe makes Excel keep day/month as text instead of
@@ -187,13 +185,12 @@ Public Class Cronologia
             Return False
         End Try
         ' predispone i dati time out e numero dati
-        Dim i As Integer
-        Dim variabile As String
-        Dim variabile1 As String
-        Dim variabile2 As String
-        Dim variabile3 As String
+        Dim bits As String
+        Dim mese As String
+        Dim byteAlto As String
+        Dim minuti As String
         Dim j, varc, t As Integer
-        Dim somma As Integer
+        Dim riga As Integer
 
         Dim byteV As Byte
         Dim byteF As Byte
@@ -248,35 +245,31 @@ Public Class Cronologia
                         ' 7 … are the PDC and boiler times. The rest (1, 5, 9, 13) are years,
                         ' matching the four-row layout of Tabella_Cronologia.
                         Select Case indice1
-                            Case "0", "4", "8", "12"
-                                variabile = bitizzo(CInt(valore))
-                                variabile1 = BinToInt(Microsoft.VisualBasic.Right(variabile, 8))
+                            Case 0, 4, 8, 12
+                                bits = bitizzo(CInt(valore))
+                                mese = BinToInt(Microsoft.VisualBasic.Right(bits, 8))
                                 ' Two-digit padding makes an empty slot read "00/00", which the
                                 ' test on row 204 relies on. For example, 5 and 3 give "05/03".
-                                If Len(variabile1) = 1 Then
-                                    variabile1 = "0" & variabile1
-                                Else
-                                    variabile1 = variabile1
+                                If Len(mese) = 1 Then
+                                    mese = "0" & mese
                                 End If
 
-                                variabile2 = BinToInt(Microsoft.VisualBasic.Left(Microsoft.VisualBasic.Right(variabile, 17), 8))
-                                If Len(variabile2) = 1 Then
-                                    variabile2 = "0" & variabile2
-                                Else
-                                    variabile2 = variabile2
+                                byteAlto = BinToInt(Microsoft.VisualBasic.Left(Microsoft.VisualBasic.Right(bits, 17), 8))
+                                If Len(byteAlto) = 1 Then
+                                    byteAlto = "0" & byteAlto
                                 End If
-                                DataGridViewX1.Rows(indice1 + ((lettura / 2) * t)).Cells(2).Value = variabile2 & "/" & variabile1
-                            Case "2", "3", "6", "7", "10", "11", "14", "15"
+                                DataGridViewX1.Rows(indice1 + ((lettura / 2) * t)).Cells(2).Value = byteAlto & "/" & mese
+                            Case 2, 3, 6, 7, 10, 11, 14, 15
 
-                                variabile = bitizzo(CInt(valore))
-                                variabile3 = BinToInt(Microsoft.VisualBasic.Right(variabile, 8))
+                                bits = bitizzo(CInt(valore))
+                                minuti = BinToInt(Microsoft.VisualBasic.Right(bits, 8))
                                 ' ButtonX4 takes hours as Left(…, 2) and minutes as Right(…, 2),
                                 ' so both fields must stay two characters.
-                                If Len(variabile3) = 1 Then variabile3 = "0" & variabile3
-                                variabile2 = BinToInt(Microsoft.VisualBasic.Left(Microsoft.VisualBasic.Right(variabile, 17), 8))
-                                If Len(variabile2) = 1 Then variabile2 = "0" & variabile2
+                                If Len(minuti) = 1 Then minuti = "0" & minuti
+                                byteAlto = BinToInt(Microsoft.VisualBasic.Left(Microsoft.VisualBasic.Right(bits, 17), 8))
+                                If Len(byteAlto) = 1 Then byteAlto = "0" & byteAlto
 
-                                DataGridViewX1.Rows(indice1 + ((lettura / 2) * t)).Cells(2).Value = variabile2 & ":" & variabile3
+                                DataGridViewX1.Rows(indice1 + ((lettura / 2) * t)).Cells(2).Value = byteAlto & ":" & minuti
                             Case Else
                                 DataGridViewX1.Rows(indice1 + ((lettura / 2) * t)).Cells(2).Value = valore
                         End Select
@@ -307,13 +300,13 @@ Public Class Cronologia
         If SOVRASCRITTO = 0 Then
             ' Removal runs from the bottom so the indexes still to remove don't shift. For
             ' example, numtrend 10 keeps rows 0 to 39.
-            For somma = j To numtrend * 4 Step -1
-                DataGridViewX1.Rows.Remove(DataGridViewX1.Rows(somma))
+            For riga = j To numtrend * 4 Step -1
+                DataGridViewX1.Rows.Remove(DataGridViewX1.Rows(riga))
             Next
         Else
             ' j is 207 here, so this loop never runs and all 52 cycles stay.
-            For somma = j To 208 Step -1
-                DataGridViewX1.Rows.Remove(DataGridViewX1.Rows(somma))
+            For riga = j To 208 Step -1
+                DataGridViewX1.Rows.Remove(DataGridViewX1.Rows(riga))
             Next
         End If
         DataGridViewX1.Visible = True
@@ -383,14 +376,14 @@ Public Class Cronologia
         ReDim oraMINUTIcaldaia(numtrend - 1)
         ReDim datatrend(numtrend - 1)
         Dim j As Integer
-        Dim sendamento As String
-        Dim giornomese2 As String
+        Dim nomeCiclo As String
+        Dim descrizioneRiga As String
         Dim contatore As Integer = 1
         Dim tempo As Double
         For Each row As Object In DataGridViewX1.Rows
-            sendamento = "Ciclo " & j + 1
-            giornomese2 = row.cells(1).value
-            If giornomese2.IndexOf(sendamento) <> -1 Then
+            nomeCiclo = "Ciclo " & j + 1
+            descrizioneRiga = row.cells(1).value
+            If descrizioneRiga.IndexOf(nomeCiclo) <> -1 Then
                 Select Case contatore
                     Case 4
                         ' "hh:mm" becomes decimal hours. For example, "02:30" gives 2 + 30/60 =

@@ -28,44 +28,41 @@ Public Class Instagrafici
 
         If SOVRASCRITTO = 1 Then
             numtrend = 52
-        Else
 
-            numtrend = numtrend
         End If
         'STAMPO IL GRAFICO PER LA PRIMA VOLTA
-        Dim serienames1, serienames2, datevisual() As String
-        Dim pdc1(), dati1(), dati() As Double
+        Dim nomeSerie, datevisual() As String
+        Dim pdc1(), caldaia1() As Double
 
         pdc1 = tempoPDC
-        dati1 = tempoCALDAIA
+        caldaia1 = tempoCALDAIA
         datevisual = datatrend
 
 
         ' These names are also the series lookup keys and the value tested below; renaming one
         ' here without the test sends it to the boiler branch.
         Dim seriesName() As String = New String(1) {"Tempo PDC", "Tempo Caldaia"}
-        Dim arr() As Double
 
         ' Clearing is required because adding a series whose name already exists throws, and this
         ' handler runs repeatedly.
         Chart1.Series.Clear()
 
-        For Each serienames1 In seriesName
-            Chart1.Series.Add(New Series(serienames1))
-            Chart1.Series(serienames1).IsValueShownAsLabel = True
-            Chart1.Series(serienames1).ChartType = DataVisualization.Charting.SeriesChartType.StackedColumn
+        For Each nomeSerie In seriesName
+            Chart1.Series.Add(New Series(nomeSerie))
+            Chart1.Series(nomeSerie).IsValueShownAsLabel = True
+            Chart1.Series(nomeSerie).ChartType = DataVisualization.Charting.SeriesChartType.StackedColumn
 
-            If serienames1 = "Tempo PDC" Then
+            If nomeSerie = "Tempo PDC" Then
 
                 ' Dates are the X values and heat pump times the Y values; both series bind the
                 ' same dates so their columns stack per date.
-                Chart1.Series(serienames1).Points.DataBindXY(datevisual, (pdc1))
+                Chart1.Series(nomeSerie).Points.DataBindXY(datevisual, (pdc1))
 
                 Dim puntopdc As DataPoint
 
                 i = 0
 
-                For Each puntopdc In Chart1.Series(serienames1).Points
+                For Each puntopdc In Chart1.Series(nomeSerie).Points
 
                     ' The text label replaces the numeric value label; oraMINUTIpdc needs at least
                     ' one entry per bound point or the index throws.
@@ -84,13 +81,13 @@ Public Class Instagrafici
 
             Else
 
-                Chart1.Series(serienames1).Points.DataBindXY(datevisual, (dati1))
+                Chart1.Series(nomeSerie).Points.DataBindXY(datevisual, (caldaia1))
 
                 Dim puntocaldaia As DataPoint
 
                 i = 0
 
-                For Each puntocaldaia In Chart1.Series(serienames1).Points
+                For Each puntocaldaia In Chart1.Series(nomeSerie).Points
 
                     ' Same rule as the heat pump series: oraMINUTIcaldaia needs one entry per
                     ' bound point.

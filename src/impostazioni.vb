@@ -40,7 +40,7 @@ Public Class impostazioni
                     Dim n As Integer = arrToken(0)
                     Dim imp As String = arrToken(1)
 
-                    ComboBox1.Items.Add(imp.ToString)
+                    ComboBox1.Items.Add(imp)
 
                     ' Preselects the plant whose node matches the saved node setting.
                     If CStr(n) = TextBoxX2.Text Then
@@ -62,7 +62,7 @@ Public Class impostazioni
         ComboBox1.BackColor = Color.FromArgb(64, 64, 64)
         TextBoxX2.ForeColor = Color.White
         Me.BackColor = Color.FromArgb(12, 83, 85)
-        For Each s As [String] In My.Computer.Ports.SerialPortNames
+        For Each s As String In My.Computer.Ports.SerialPortNames
             ListBoxAdv1.Items.Add(s)
         Next
 
@@ -119,14 +119,13 @@ Public Class impostazioni
 
                 If Me.ComboBox1.Text <> "" Then
                     Form1.LabelX25.Text = "Impianto: " & Me.ComboBox1.Text
-                    Form1.LabelX25.Visible = 1
+                    Form1.LabelX25.Visible = True
                 Else
                     Form1.LabelX25.Text = "Impianto: " & "-"
                 End If
                 Me.Hide()
 
 
-fine:
                 ' Row 0, cell 2 of Form1's grid holds the firmware code as text. "262" is shown as
                 ' 1.06, and "258" warns and ends the program.
                 If (Form1.DataGridViewX2.Rows(0).Cells(2).Value = "262") Then
@@ -158,7 +157,7 @@ fine:
 
         ' The list is rebuilt, so ports that are no longer present disappear.
         Me.ListBoxAdv1.Items.Clear()
-        For Each s As [String] In My.Computer.Ports.SerialPortNames
+        For Each s As String In My.Computer.Ports.SerialPortNames
             Me.ListBoxAdv1.Items.Add(s)
             My.MySettings.Default.seriale = Me.ListBoxAdv1.SelectedItem
         Next
@@ -186,9 +185,9 @@ fine:
         Dim CRC16(1) As Byte
 
         '#Slave Address byte 0
-        ModBusCommand(0) = CType(slaveAddress, Byte)
+        ModBusCommand(0) = slaveAddress
         '#Function Code byte 1
-        ModBusCommand(1) = CType(functionCode, Byte)
+        ModBusCommand(1) = functionCode
         '#Start Address byte 2,3
         ModBusCommand(2) = CType(startAddress \ 256, Byte)
         ModBusCommand(3) = CType(startAddress Mod 256, Byte)
@@ -205,9 +204,9 @@ fine:
 
     Private Function CRC(ByVal data() As Byte) As Byte()
         '#Function to calculate a CRC16
-        Dim CRCFull As UInt16 = CType("&HFFFF", UInt16)
-        Dim CRCHigh As Byte = CType("&HF", Byte)
-        Dim CRCLow As Byte = CType("&HFF", Byte)
+        Dim CRCFull As UInt16 = &HFFFF
+        Dim CRCHigh As Byte = &HF
+        Dim CRCLow As Byte = &HFF
         Dim CRCLSB As Char
         Dim crcBytes(1) As Byte
 
@@ -270,9 +269,7 @@ fine:
 
         Dim b As Brush = New SolidBrush(Color.FromArgb(64, 64, 64))
         Dim r As Rectangle = e.Bounds
-        Dim back As Brush
-        Dim sImportance As String = ComboBox1.Items(e.Index)
-        Dim style As FontStyle
+        Dim nomeImpianto As String = ComboBox1.Items(e.Index)
 
         ' The selected item gets an orange background. The others get the dark grey used by the
         ' other inputs.
@@ -284,9 +281,8 @@ fine:
             e.Graphics.FillRectangle(b, r)
         End If
 
-        back = Brushes.White
 
-        e.Graphics.DrawString(sImportance, ComboBox1.Font, back, r.X, r.Y)
+        e.Graphics.DrawString(nomeImpianto, ComboBox1.Font, Brushes.White, r.X, r.Y)
 
     End Sub
 
@@ -314,7 +310,6 @@ fine:
                     End If
                 Loop
             End Using
-        Else
 
         End If
 
@@ -323,7 +318,7 @@ fine:
     Private Sub ButtonX3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonX3.Click
         Dim ds As String = "Nodi trovati: "
         My.MySettings.Default.seriale = Me.ListBoxAdv1.SelectedItem
-        ProgressBarX1.Visible = 1
+        ProgressBarX1.Visible = True
         ProgressBarX1.Value = 0
         Try
             serialPort = New SerialPort(My.MySettings.Default.seriale, 19200, Parity.None, 8, StopBits.One)
@@ -347,7 +342,7 @@ fine:
             id = i
 
             Dim tipo As Byte
-            tipo = "&H03"
+            tipo = 3
 
             Dim iAddress As UInt16
             iAddress = 1000
@@ -366,15 +361,13 @@ fine:
             ' Each node gets 150 ms to answer, so 255 nodes keep this window busy for about 38
             ' seconds.
             Thread.Sleep(150)
-            Dim BytestoRead As Integer = serialPort.BytesToRead
 
             ' More than five bytes counts as a reply; a Modbus exception reply is exactly five
             ' bytes, so it is not counted.
-            If (BytestoRead > 5) Then
+            If (serialPort.BytesToRead > 5) Then
 
                 ds = ds & " " & i & " ; "
 
-            Else
                 
 
             End If
@@ -385,7 +378,7 @@ fine:
         MsgBox(ds)
         serialPort.Close()
 fine:
-        ProgressBarX1.Visible = 0
+        ProgressBarX1.Visible = False
     End Sub
 
    

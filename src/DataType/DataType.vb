@@ -9,7 +9,7 @@ Public Enum DataType
     ''' </summary>
     Bit
     [Byte]
-    [Int]
+    Int
     DInt
     Word
     DWord
