@@ -4,7 +4,7 @@ Imports ClimaPDC.My
 
 ''' <summary>
 ''' The test bench: one UI thread for every window, the controller stand-in on a pseudo-terminal,
-''' and the message boxes that a job opens, read and closed by the tests themselves.
+''' and the message boxes that the program opens, read and closed by the tests themselves.
 ''' </summary>
 Public Module Banco
     Private ui As Control

@@ -1,6 +1,6 @@
 ''' <summary>
 ''' The registers of a working controller: the stand-in's own register file, which each test
-''' changes where its job needs.
+''' changes as it needs.
 ''' </summary>
 Public Module Registri
     Public Function Base() As Dictionary(Of Integer, Integer)
